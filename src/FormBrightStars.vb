@@ -1,0 +1,41 @@
+Imports System.IO
+
+Public Class FormBrightStars
+    Private BrightStars As New ArrayList
+
+    Private Sub FormBrightStars_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        ' Saved on any close, Cancel included; Load preselects it next time.
+        SaveSetting("AstroGemini", "5.0", "BrightStar", ComboBoxStarName.SelectedItem)
+    End Sub
+
+    Private Sub FormBrightStars_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        Dim myFile As New StreamReader("BrightStars.txt")
+        Dim currLine As String
+
+        ComboBoxStarName.Items.Clear()
+        BrightStars.Clear()
+        Do
+            currLine = myFile.ReadLine
+            ' Reading stops at end of file or at a line reading END.
+            If currLine Is Nothing OrElse currLine = "END" Then Exit Do
+            ' Names and coordinates are added in step, so SelectedIndex addresses both lists.
+            ComboBoxStarName.Items.Add(Trim(Microsoft.VisualBasic.Left(currLine, 15)))
+            BrightStars.Add(Mid(currLine, 16))
+        Loop
+        myFile.Close()
+        ComboBoxStarName.SelectedItem = GetSetting("AstroGemini", "5.0", "BrightStar", "Polaris")
+    End Sub
+
+    Private Sub ButtonGoTo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonGoTo.Click
+        G_ObjectName = ComboBoxStarName.SelectedItem
+        ' Characters 16 to 23 of the file line go to G_ObjectAr, the rest to G_ObjectDec.
+        G_ObjectAr = Mid(BrightStars(ComboBoxStarName.SelectedIndex), 1, 8)
+        G_ObjectDec = Mid(BrightStars(ComboBoxStarName.SelectedIndex), 9)
+        G_NextAction = "goto object"
+        Close()
+    End Sub
+
+    Private Sub ButtonCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonCancel.Click
+        Close()
+    End Sub
+End Class

@@ -1,0 +1,4 @@
+Partial Class FormGemini
+    Inherits System.Windows.Forms.Form
+
+End Class

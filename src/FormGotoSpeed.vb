@@ -1,0 +1,31 @@
+Option Strict On
+Option Explicit On
+
+Public Class FormGotoSpeed
+
+#Region " Finestra "
+
+    Private Sub FormGotoSpeed_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+
+        ' Val takes the leading number of parameter 140's reply; the control accepts only 20 to
+        ' 2000, its designer Minimum and Maximum.
+        UpDownSpeed.Value = CDec(Val(GeminiGetNative(140, "")))
+
+    End Sub
+    '
+    Private Sub ButtonCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonCancel.Click
+        '
+        Me.Close()
+        '
+    End Sub
+    '
+    Private Sub ButtonOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonOk.Click
+
+        GeminiSetNative(140, UpDownSpeed.Value.ToString)
+        Me.Close()
+
+    End Sub
+
+#End Region
+
+End Class

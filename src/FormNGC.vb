@@ -1,0 +1,43 @@
+Imports System.Math
+Imports System.IO
+''' <summary>
+''' Each combo item and its entry in BrightStars share the same index, which is how the Go To button
+''' finds the coordinates.
+''' </summary>
+Public Class FormNGC
+    Dim BrightStars As New ArrayList
+    Private Sub FormBrightStars_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        SaveSetting("AstroGemini", "5.0", "NGC", ComboBoxStarName.SelectedItem)
+    End Sub
+    Private Sub FormBrightStars_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+        Dim BsFile As New StreamReader("NGC.txt")
+        Dim StarInput As String
+        ComboBoxStarName.Items.Clear()
+        BrightStars.Clear()
+        Do
+            StarInput = BsFile.ReadLine
+            ' Reading stops at end of file or at a line reading "END"; any lines after it are
+            ' ignored.
+            If StarInput Is Nothing OrElse StarInput = "END" Then Exit Do
+            ' Columns 1-15 hold the name and everything from column 16 on holds the coordinates.
+            ComboBoxStarName.Items.Add(Trim(Microsoft.VisualBasic.Left(StarInput, 15)))
+            BrightStars.Add(Microsoft.VisualBasic.Mid(StarInput, 16))
+        Loop
+        BsFile.Close()
+        ComboBoxStarName.SelectedItem = GetSetting("AstroGemini", "5.0", "NGC", "NGC1")
+    End Sub
+    Private Sub ButtonGoTo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonGoTo.Click
+        G_ObjectName = ComboBoxStarName.SelectedItem
+        ' The first 8 characters of the stored tail are the RA and the rest is the Dec.
+        G_ObjectAr = Mid(BrightStars.Item(ComboBoxStarName.SelectedIndex), 1, 8)
+        G_ObjectDec = Mid(BrightStars.Item(ComboBoxStarName.SelectedIndex), 9)
+        ' Only this button sets G_NextAction; Cancel leaves it unchanged.
+        G_NextAction = "goto object"
+        Me.Close()
+    End Sub
+    Private Sub ButtonCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonCancel.Click
+        Me.Close()
+    End Sub
+
+
+End Class
