@@ -835,8 +835,6 @@ Partial Class FormGemini
         '
         'SerialPortGemini
         '
-        Me.SerialPortGemini.DiscardNull = True
-        Me.SerialPortGemini.ParityReplace = CType(0, Byte)
         Me.SerialPortGemini.ReadTimeout = 500
         '
         'StatusPier
