@@ -1,0 +1,117 @@
+Imports System.Diagnostics
+Imports System.IO
+Imports System.Reflection
+
+''' <summary>
+''' Starts the controller stand-in (stubs/GeminiStandIn) on a pseudo-terminal linked as COM1 in the
+''' tests' folder, as ../../start does, and stops it again. One per test class.
+''' </summary>
+Public Class StandIn
+    Implements IDisposable
+
+    Private ReadOnly Socat As Process
+
+    Public Sub New()
+        Me.New("--online")
+    End Sub
+
+    Protected Sub New(ByVal args As String)
+        Dim folder As String = AppDomain.CurrentDomain.BaseDirectory
+        Directory.SetCurrentDirectory(folder)
+        File.Delete(Path.Combine(folder, "COM1"))
+        Socat = Process.Start(New ProcessStartInfo("socat",
+            "PTY,link=COM1,raw,echo=0 ""EXEC:mono " & Path.Combine(folder, "GeminiStandIn.exe") & " " & args & """") With {.UseShellExecute = False})
+        Ui.Pump(Function() File.Exists(Path.Combine(folder, "COM1")), 10)
+        SaveSetting("AstroGemini", "5.0", "PortName", "COM1")
+        SaveSetting("AstroGemini", "5.0", "Mount", "5")
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Ui.Disconnect()
+        If Not Socat.HasExited Then Socat.Kill()
+        Socat.WaitForExit()
+    End Sub
+End Class
+
+''' <summary>The stand-in at power-on, asking for the GPS site first.</summary>
+Public Class StandInAtPowerOn
+    Inherits StandIn
+    Public Sub New()
+        MyBase.New("")
+    End Sub
+End Class
+
+''' <summary>Drives the program's own forms the way a user does, from the test thread.</summary>
+Public Module Ui
+
+    Public ReadOnly Property Main As FormGemini
+        Get
+            Return AstroGemini.My.MyProject.Forms.FormGemini
+        End Get
+    End Property
+
+    ''' <summary>Runs the message loop until the condition holds; False when the time runs out.</summary>
+    Public Function Pump(ByVal condition As Func(Of Boolean), ByVal seconds As Double) As Boolean
+        Dim until As Date = Now.AddSeconds(seconds)
+        Do Until condition()
+            If Now > until Then Return False
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        Loop
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Waits inside whatever modal loop is running for a form whose type name is given, then runs
+    ''' the action on it once. Returns a list that holds what the action returned.
+    ''' </summary>
+    Public Function WhenShown(ByVal typeName As String, ByVal action As Func(Of Form, String)) As List(Of String)
+        Dim seen As New List(Of String)
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms
+                                       If f.GetType().Name = typeName AndAlso f.Visible Then
+                                           timer.Stop()
+                                           seen.Add(action(f))
+                                           Exit For
+                                       End If
+                                   Next
+                               End Sub
+        timer.Start()
+        Return seen
+    End Function
+
+    ''' <summary>Answers the next message box with the given result and keeps its caption and text.</summary>
+    Public Function Answer(ByVal result As DialogResult) As List(Of String)
+        Return WhenShown("MessageBoxForm", Function(box)
+                                               Dim text As String = CStr(box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box))
+                                               box.DialogResult = result
+                                               Return box.Text & "|" & text
+                                           End Function)
+    End Function
+
+    Public Sub Press(ByVal control As Control, ByVal methodName As String)
+        Dim args As New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0)
+        control.GetType().GetMethod(methodName, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(control, New Object() {args})
+    End Sub
+
+    Public Sub Connect()
+        Main.Show()
+        If Not Main.MenuConnect.Checked Then Main.MenuConnect.PerformClick()
+        Assert.True(Pump(Function() Main.StatusConnect.Text = "Online" AndAlso Not G_FirstLoop, 40), "not online: " & Main.StatusConnect.Text)
+    End Sub
+
+    Public Sub Disconnect()
+        If Main.MenuConnect.Checked Then
+            Main.MenuConnect.PerformClick()
+            Pump(Function() Main.StatusAr.Text = "-", 10)
+        End If
+    End Sub
+
+    ''' <summary>Waits for the next online poll to have run.</summary>
+    Public Sub NextPoll()
+        Dim before As String = GetSetting("AstroLink", "AstroGemini", "Connected", "0")
+        SaveSetting("AstroLink", "AstroGemini", "Connected", "poll")
+        Assert.True(Pump(Function() GetSetting("AstroLink", "AstroGemini", "Connected", "") <> "poll", 20))
+    End Sub
+End Module

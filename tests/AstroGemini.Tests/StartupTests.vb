@@ -1,0 +1,19 @@
+Public Class StartupTests
+    Implements IClassFixture(Of StandInAtPowerOn)
+
+    ' Job 4: from power-on the GPS exchange sends the stored site, then Cold Start brings it online.
+    <Fact>
+    Public Sub PowerOnTakesTheSiteByGpsThenColdStart()
+        SaveSetting("AstroGemini", "5.0", "Latitude", "45.5")
+        SaveSetting("AstroGemini", "5.0", "Longitude", "-9.25")
+        Dim startup As List(Of String) = WhenShown("FormStartup", Function(f)
+                                                                      CType(f, FormStartup).ButtonColdStart.PerformClick()
+                                                                      Return "shown"
+                                                                  End Function)
+        Connect()
+        Assert.Single(startup)
+        Assert.Equal("+45*30", GeminiGetLx(":Gt#"))
+        Assert.Equal("+009*15", GeminiGetLx(":Gg#"))
+        Disconnect()
+    End Sub
+End Class
