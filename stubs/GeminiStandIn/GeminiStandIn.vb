@@ -135,6 +135,7 @@ Module GeminiStandIn
     Sub Main(ByVal args() As String)
         Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.InvariantCulture
         If Array.IndexOf(args, "--online") >= 0 Then State = "G"
+        Ra = Wrap(Sidereal() - HomeHa, 24)
         For id As Integer = 201 To 211
             Model(id) = 0
         Next
