@@ -4,6 +4,7 @@
 ' slews and moves change the position it reports, and alt/az, sidereal time and hour angle are
 ' computed from that position, the site and its clock. What it answers is read from the program's
 ' code and ../../../shared/gemini-standin.md; "--online" starts it online instead of at power-on.
+' Every command it receives is written to standard error, one a line.
 Imports System.IO
 Imports System.Text
 Imports System.Threading
@@ -159,6 +160,8 @@ Module GeminiStandIn
                     End Select
                 ElseIf (mode = "$"c AndAlso c = vbLf) OrElse (mode <> "$"c AndAlso c = "#"c) Then
                     Dim text As String = parser.ToString()
+                    ' Each command received is traced on standard error, one a line.
+                    Console.Error.WriteLine(mode & text)
                     Select Case mode
                         Case ":"c : Lx(text)
                         Case "<"c

@@ -10,6 +10,15 @@ Public Class StandIn
     Implements IDisposable
 
     Private ReadOnly Socat As Process
+    Private Shared ReadOnly Trace As New Text.StringBuilder
+
+    ''' <summary>Every command the stand-in has received, one a line, as it traces them.</summary>
+    Public Shared Function Received() As String
+        Pump(Function() False, 0.3)
+        SyncLock Trace
+            Return Trace.ToString()
+        End SyncLock
+    End Function
 
     Public Sub New()
         Me.New("--online")
@@ -20,7 +29,13 @@ Public Class StandIn
         Directory.SetCurrentDirectory(folder)
         File.Delete(Path.Combine(folder, "COM1"))
         Socat = Process.Start(New ProcessStartInfo("socat",
-            "PTY,link=COM1,raw,echo=0 ""EXEC:mono " & Path.Combine(folder, "GeminiStandIn.exe") & " " & args & """") With {.UseShellExecute = False})
+            "PTY,link=COM1,raw,echo=0 ""EXEC:mono " & Path.Combine(folder, "GeminiStandIn.exe") & " " & args & """") With {.UseShellExecute = False, .RedirectStandardError = True})
+        AddHandler Socat.ErrorDataReceived, Sub(sender, e)
+                                                SyncLock Trace
+                                                    Trace.AppendLine(e.Data)
+                                                End SyncLock
+                                            End Sub
+        Socat.BeginErrorReadLine()
         Ui.Pump(Function() File.Exists(Path.Combine(folder, "COM1")), 10)
         SaveSetting("AstroGemini", "5.0", "PortName", "COM1")
         SaveSetting("AstroGemini", "5.0", "Mount", "5")
@@ -81,19 +96,57 @@ Public Module Ui
         Return seen
     End Function
 
-    ''' <summary>Answers the next message box with the given result and keeps its caption and text.</summary>
-    Public Function Answer(ByVal result As DialogResult) As List(Of String)
-        Return WhenShown("MessageBoxForm", Function(box)
-                                               Dim text As String = CStr(box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box))
-                                               box.DialogResult = result
-                                               Return box.Text & "|" & text
-                                           End Function)
+    ''' <summary>
+    ''' Answers the next message boxes, as many as given, with the given result, and keeps each one's
+    ''' caption and text as "caption|text".
+    ''' </summary>
+    Public Function Answer(ByVal result As DialogResult, Optional ByVal count As Integer = 1) As List(Of String)
+        Dim seen As New List(Of String)
+        Dim answered As New List(Of Form)
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms
+                                       If f.GetType().Name = "MessageBoxForm" AndAlso f.Visible AndAlso Not answered.Contains(f) Then
+                                           answered.Add(f)
+                                           Dim text As Object = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
+                                           seen.Add(f.Text & "|" & CStr(text))
+                                           f.DialogResult = result
+                                           If seen.Count = count Then timer.Stop()
+                                           Exit For
+                                       End If
+                                   Next
+                               End Sub
+        timer.Start()
+        Return seen
+    End Function
+
+    Public Function IsOpen(ByVal typeName As String) As Boolean
+        For Each f As Form In Application.OpenForms
+            If f.GetType().Name = typeName AndAlso f.Visible Then Return True
+        Next
+        Return False
     End Function
 
     Public Sub Press(ByVal control As Control, ByVal methodName As String)
         Dim args As New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0)
         control.GetType().GetMethod(methodName, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(control, New Object() {args})
     End Sub
+
+    ''' <summary>The colour an LED picture shows at its centre: "Red", "Green", "Yellow" or "Black".</summary>
+    Public Function Led(ByVal box As PictureBox) As String
+        Dim c As Drawing.Color = CType(box.Image, Drawing.Bitmap).GetPixel(8, 8)
+        If c.R > 128 AndAlso c.G > 128 Then Return "Yellow"
+        If c.R > 128 Then Return "Red"
+        If c.G > 128 Then Return "Green"
+        Return "Black"
+    End Function
+
+    ''' <summary>Declination in degrees as the controller reports it.</summary>
+    Public Function Declination() As Double
+        Dim d As String = GeminiGetLx(":GD#")
+        Dim value As Double = Val(d.Substring(1, 2)) + Val(d.Substring(4, 2)) / 60 + Val(d.Substring(7, 2)) / 3600
+        Return If(d.StartsWith("-"), -value, value)
+    End Function
 
     Public Sub Connect()
         Main.Show()
