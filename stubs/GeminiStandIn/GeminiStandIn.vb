@@ -858,14 +858,14 @@ Module GeminiStandIn
                 BodyPosition(HcBody, bodyRa, bodyDec)
                 text = HcBody & vbCrLf & "RA " & RaText(bodyRa) & " DE " & DecText(bodyDec, False)
             Case "confirm" : text = HcBody & vbCrLf & "CONFIRM?"
-            Case "goto" : text = "GOTO " & HcBody & vbCrLf & "RA " & RaText(Ra) & " DE " & DecText(Dec, False)
+            Case "goto" : text = HcBody & vbCrLf & "GOTO " & RaText(Ra) & " " & DecText(Dec, False)
             Case "finished" : text = "F I N I S H E D"
             Case "interrupted" : text = "* Interrupted *"
             Case "below" : text = "BELOW HORIZON !"
             Case "message" : text = HcMessage
             Case Else : text = "RA " & RaText(Ra) & vbCrLf & "DE " & DecText(Dec)
         End Select
-        Send(text & vbCrLf & Chr(25))
+        Send(text & Chr(25))
         LastFrame = Date.UtcNow
     End Sub
 
