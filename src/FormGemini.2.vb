@@ -751,7 +751,7 @@ Partial Public Class FormGemini
                         ' For example, 45.25 becomes "+45*15".
                         If userLong < 0 Then strDms = "-" Else strDms = "+"
                         userLong = Math.Abs(userLong)
-                        strDms = strDms & Format(userLong, "00")
+                        strDms = strDms & Format(Int(userLong), "00")
                         userLong = userLong - Int(userLong)
                         userLong = userLong * 60
                         strDms = strDms & "*" & Format(userLong, "00")
@@ -760,7 +760,7 @@ Partial Public Class FormGemini
                         ' becomes ":Sg+009*15#".
                         If dblTmp < 0 Then msg = "+" Else msg = "-"
                         dblTmp = Math.Abs(dblTmp)
-                        msg = msg & Format(dblTmp, "000")
+                        msg = msg & Format(Int(dblTmp), "000")
                         dblTmp = dblTmp - Int(dblTmp)
                         dblTmp = dblTmp * 60
                         msg = msg & "*" & Format(dblTmp, "00")
