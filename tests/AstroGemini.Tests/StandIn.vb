@@ -142,11 +142,15 @@ Public Module Ui
         Return "Black"
     End Function
 
-    ''' <summary>Declination in degrees as the controller reports it.</summary>
+    ''' <summary>Degrees of a reply such as "+45*30:15" or "180*00:00".</summary>
+    Public Function Degrees(ByVal text As String) As Double
+        Dim parts() As String = text.TrimStart("+"c, "-"c).Split("*"c, ":"c)
+        Dim value As Double = Val(parts(0)) + Val(parts(1)) / 60 + Val(parts(2)) / 3600
+        Return If(text.StartsWith("-"), -value, value)
+    End Function
+
     Public Function Declination() As Double
-        Dim d As String = GeminiGetLx(":GD#")
-        Dim value As Double = Val(d.Substring(1, 2)) + Val(d.Substring(4, 2)) / 60 + Val(d.Substring(7, 2)) / 3600
-        Return If(d.StartsWith("-"), -value, value)
+        Return Degrees(GeminiGetLx(":GD#"))
     End Function
 
     Public Sub Connect()
