@@ -101,16 +101,19 @@ Public Class DataTests
         GeminiGetLx(":MS#")
         GeminiGetLx(":CM#")
         Dim items As New List(Of String)
-        Dim log As List(Of String) = WhenShown("FormObservingLog", Function(f)
-                                                                       Dim list As ListBox = CType(f, FormObservingLog).ListBoxObsLog
-                                                                       Pump(Function() list.Items.Count > 0, 5)
-                                                                       For Each item As Object In list.Items
-                                                                           items.Add(CStr(item))
-                                                                       Next
-                                                                       f.Close()
-                                                                       Return ""
-                                                                   End Function)
-        Main.MenuObsLog.PerformClick()
+        Dim readLog As Action = Sub()
+                                    items.Clear()
+                                    WhenShown("FormObservingLog", Function(f)
+                                                                      Pump(Function() f.Text = "Diario osservativo del Gemini:", 5)
+                                                                      For Each item As Object In CType(f, FormObservingLog).ListBoxObsLog.Items
+                                                                          items.Add(CStr(item))
+                                                                      Next
+                                                                      f.Close()
+                                                                      Return ""
+                                                                  End Function)
+                                    Main.MenuObsLog.PerformClick()
+                                End Sub
+        readLog()
         Dim today As String = Format(Now, "ddd dd MMM yyyy")
         Assert.Contains(items, Function(i) i.StartsWith(today) AndAlso i.EndsWith(" - Avvio in modalità Warm Start"))
         Assert.Contains(items, Function(i) i.StartsWith(today) AndAlso i.EndsWith(" - GoTo Deneb               (RA: " & target & " Dec: +45*16:49)"))
@@ -118,16 +121,7 @@ Public Class DataTests
         Dim cleared As List(Of String) = Answer(DialogResult.OK, 2)
         Main.MenuObsLogClear.PerformClick()
         Assert.Equal("Operazione completata.|Il diario osservativo del Gemini è stato svuotato.", cleared(1))
-        items.Clear()
-        WhenShown("FormObservingLog", Function(f)
-                                          Pump(Function() f.Text = "Diario osservativo del Gemini:", 5)
-                                          For Each item As Object In CType(f, FormObservingLog).ListBoxObsLog.Items
-                                              items.Add(CStr(item))
-                                          Next
-                                          f.Close()
-                                          Return ""
-                                      End Function)
-        Main.MenuObsLog.PerformClick()
+        readLog()
         Assert.Empty(items)
     End Sub
 

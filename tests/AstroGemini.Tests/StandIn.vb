@@ -78,16 +78,19 @@ Public Module Ui
     End Function
 
     ''' <summary>
-    ''' Waits inside whatever modal loop is running for a form whose type name is given, then runs
-    ''' the action on it once. Returns a list that holds what the action returned.
+    ''' Waits inside whatever modal loop is running for forms whose type name is given, then runs
+    ''' the action once on each of the next ones, as many as given. Returns a list that holds what
+    ''' the action returned.
     ''' </summary>
-    Public Function WhenShown(ByVal typeName As String, ByVal action As Func(Of Form, String)) As List(Of String)
+    Public Function WhenShown(ByVal typeName As String, ByVal action As Func(Of Form, String), Optional ByVal count As Integer = 1) As List(Of String)
         Dim seen As New List(Of String)
+        Dim handled As New List(Of Form)
         Dim timer As New Timer With {.Interval = 100}
         AddHandler timer.Tick, Sub()
                                    For Each f As Form In Application.OpenForms
-                                       If f.GetType().Name = typeName AndAlso f.Visible Then
-                                           timer.Stop()
+                                       If f.GetType().Name = typeName AndAlso f.Visible AndAlso Not handled.Contains(f) Then
+                                           handled.Add(f)
+                                           If handled.Count = count Then timer.Stop()
                                            seen.Add(action(f))
                                            Exit For
                                        End If
@@ -102,23 +105,11 @@ Public Module Ui
     ''' caption and text as "caption|text".
     ''' </summary>
     Public Function Answer(ByVal result As DialogResult, Optional ByVal count As Integer = 1) As List(Of String)
-        Dim seen As New List(Of String)
-        Dim answered As New List(Of Form)
-        Dim timer As New Timer With {.Interval = 100}
-        AddHandler timer.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms
-                                       If f.GetType().Name = "MessageBoxForm" AndAlso f.Visible AndAlso Not answered.Contains(f) Then
-                                           answered.Add(f)
-                                           Dim text As Object = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
-                                           seen.Add(f.Text & "|" & CStr(text))
-                                           f.DialogResult = result
-                                           If seen.Count = count Then timer.Stop()
-                                           Exit For
-                                       End If
-                                   Next
-                               End Sub
-        timer.Start()
-        Return seen
+        Return WhenShown("MessageBoxForm", Function(box)
+                                               Dim text As Object = box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box)
+                                               box.DialogResult = result
+                                               Return box.Text & "|" & CStr(text)
+                                           End Function, count)
     End Function
 
     Public Function IsOpen(ByVal typeName As String) As Boolean
