@@ -68,6 +68,18 @@ Public Class ConnectionTests
         Assert.True(Main.MenuSettings.Enabled)
     End Sub
 
+    ' Job 3: quitting while connected asks first; Cancel keeps the window and the connection.
+    <Fact>
+    Public Sub QuitWhileConnectedAsksFirst()
+        Connect()
+        Dim box As List(Of String) = Answer(DialogResult.Cancel)
+        Main.MenuQuit.PerformClick()
+        Assert.StartsWith("Connessione attiva.|La connessione al Gemini è attualmente attiva.", box(0))
+        Assert.True(Main.Visible)
+        Assert.True(Main.SerialPortGemini.IsOpen)
+        Disconnect()
+    End Sub
+
     ' Job 3: a mount type that differs from the controller's sets it and restarts the controller.
     <Fact>
     Public Sub MountMismatchSetsTheTypeAndRestarts()
