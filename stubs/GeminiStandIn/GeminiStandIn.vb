@@ -4,7 +4,8 @@
 ' slews and moves change the position it reports, and alt/az, sidereal time and hour angle are
 ' computed from that position, the site and its clock. What it answers is read from the program's
 ' code and ../../../shared/gemini-standin.md; "--online" starts it online instead of at power-on.
-' Every command it receives is written to standard error, one a line.
+' Every command it receives is written to standard error, one a line. The focuser commands have
+' no answer and nothing reads the focuser back, so they are only traced.
 Imports System.IO
 Imports System.Text
 Imports System.Threading
@@ -50,9 +51,6 @@ Module GeminiStandIn
     Private PulseDir As String = ""
     Private PulseUntil As Date = Date.MinValue
     Private SearchUntil As Date = Date.MinValue
-    Private FocusSpeed As String = "M"
-    Private FocusMoving As Integer = 0
-    Private FocusPosition As Double = 0
 
     ' Target set with :Sr/:Sd or :Sz/:Sa and named with :ON.
     Private TargetRa As Double, TargetDec As Double
@@ -341,7 +339,6 @@ Module GeminiStandIn
                 Case "w" : Ra = Wrap(Ra - guide / 15, 24)
             End Select
         End If
-        FocusPosition += FocusMoving * dt * If(FocusSpeed = "F", 100, If(FocusSpeed = "M", 10, 1))
         Dim slewStep As Double = GotoSpeed / 20.0 * dt
         Select Case SlewKind
             Case "flip"
@@ -562,12 +559,6 @@ Module GeminiStandIn
                 PulseDir = cmd.Substring(2, 1)
                 PulseUntil = Date.UtcNow.AddMilliseconds(Val(cmd.Substring(3)))
             Case cmd.Length = 2 AndAlso cmd(0) = "p"c : Precession = CInt(Val(cmd.Substring(1)))
-            Case cmd = "FF" : FocusSpeed = "F"
-            Case cmd = "FM" : FocusSpeed = "M"
-            Case cmd = "FS" : FocusSpeed = "S"
-            Case cmd = "F+" : FocusMoving = 1
-            Case cmd = "F-" : FocusMoving = -1
-            Case cmd = "FQ" : FocusMoving = 0
             Case cmd = "GE" : Send(AlarmTime & "#")
             Case cmd.StartsWith("SE")
                 AlarmTime = cmd.Substring(2)
