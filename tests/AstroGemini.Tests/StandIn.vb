@@ -33,7 +33,6 @@ Public Class StandIn
         AddHandler Socat.ErrorDataReceived, Sub(sender, e)
                                                 SyncLock Trace
                                                     Trace.AppendLine(e.Data)
-                                                    File.AppendAllText("standin.log", e.Data & vbLf)
                                                 End SyncLock
                                             End Sub
         Socat.BeginErrorReadLine()
