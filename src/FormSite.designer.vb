@@ -128,7 +128,6 @@ Partial Class FormSite
         Me.UpDownLonSec.Name = "UpDownLonSec"
         Me.UpDownLonSec.Size = New System.Drawing.Size(54, 20)
         Me.UpDownLonSec.TabIndex = 2
-        Me.UpDownLonSec.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
         'UpDownLonMin
         '
@@ -137,7 +136,6 @@ Partial Class FormSite
         Me.UpDownLonMin.Name = "UpDownLonMin"
         Me.UpDownLonMin.Size = New System.Drawing.Size(45, 20)
         Me.UpDownLonMin.TabIndex = 1
-        Me.UpDownLonMin.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
         'UpDownLonDeg
         '
@@ -146,7 +144,6 @@ Partial Class FormSite
         Me.UpDownLonDeg.Name = "UpDownLonDeg"
         Me.UpDownLonDeg.Size = New System.Drawing.Size(45, 20)
         Me.UpDownLonDeg.TabIndex = 0
-        Me.UpDownLonDeg.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
         'GroupBox2
         '
@@ -192,7 +189,6 @@ Partial Class FormSite
         Me.UpDownLatSec.Name = "UpDownLatSec"
         Me.UpDownLatSec.Size = New System.Drawing.Size(54, 20)
         Me.UpDownLatSec.TabIndex = 2
-        Me.UpDownLatSec.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
         'UpDownLatMin
         '
@@ -201,7 +197,6 @@ Partial Class FormSite
         Me.UpDownLatMin.Name = "UpDownLatMin"
         Me.UpDownLatMin.Size = New System.Drawing.Size(45, 20)
         Me.UpDownLatMin.TabIndex = 1
-        Me.UpDownLatMin.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
         'UpDownLatDeg
         '
@@ -210,7 +205,6 @@ Partial Class FormSite
         Me.UpDownLatDeg.Name = "UpDownLatDeg"
         Me.UpDownLatDeg.Size = New System.Drawing.Size(45, 20)
         Me.UpDownLatDeg.TabIndex = 0
-        Me.UpDownLatDeg.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
         'ButtonOk
         '
