@@ -751,6 +751,9 @@ Partial Public Class FormGemini
                         ' For example, 45.25 becomes "+45*15".
                         If userLong < 0 Then strDms = "-" Else strDms = "+"
                         userLong = Math.Abs(userLong)
+                        ' Rounded to whole minutes first, so that 59.5 minutes or more carry into the
+                        ' degrees: 45.9975 becomes "+46*00", not "+45*60".
+                        userLong = Math.Round(userLong * 60, MidpointRounding.AwayFromZero) / 60
                         strDms = strDms & Format(Int(userLong), "00")
                         userLong = userLong - Int(userLong)
                         userLong = userLong * 60
@@ -760,6 +763,7 @@ Partial Public Class FormGemini
                         ' becomes ":Sg+009*15#".
                         If dblTmp < 0 Then msg = "+" Else msg = "-"
                         dblTmp = Math.Abs(dblTmp)
+                        dblTmp = Math.Round(dblTmp * 60, MidpointRounding.AwayFromZero) / 60
                         msg = msg & Format(Int(dblTmp), "000")
                         dblTmp = dblTmp - Int(dblTmp)
                         dblTmp = dblTmp * 60
@@ -802,6 +806,7 @@ Partial Public Class FormGemini
                 SaveSetting("AstroLink", "AstroGemini", "Connected", "0")
                 StatusConnect.Text = "Offline"
                 Call AllDisable()
+                G_FirstLoop = True
                 FormStartup.Close()
 
         End Select

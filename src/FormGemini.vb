@@ -175,6 +175,9 @@ Partial Public Class FormGemini
             LatNS = ",N"
         End If
         LatDegDecimal = Math.Abs(LatDegDecimal)
+        ' Rounded first to the thousandths of a minute that are sent, so that a value that would
+        ' show as 60.000 minutes carries into the degrees.
+        LatDegDecimal = Math.Round(LatDegDecimal * 60000, MidpointRounding.AwayFromZero) / 60000
         LatDeg = Format(Int(LatDegDecimal), "00")
         LatDegDecimal = LatDegDecimal - Int(LatDegDecimal)
         LatDegDecimal = LatDegDecimal * 60
@@ -193,6 +196,7 @@ Partial Public Class FormGemini
             LonEW = ",E"
         End If
         LonDegDecimal = Math.Abs(LonDegDecimal)
+        LonDegDecimal = Math.Round(LonDegDecimal * 60000, MidpointRounding.AwayFromZero) / 60000
         ' Longitude degrees are padded to three digits (dddmm.mmm), latitude to two. Example:
         ' -9.25 gives ",W", "009" and 0.25 * 60 = 15, so "00915.000,W".
         LonDeg = Format(Int(LonDegDecimal), "000")

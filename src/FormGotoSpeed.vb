@@ -8,8 +8,8 @@ Public Class FormGotoSpeed
     Private Sub FormGotoSpeed_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' Val takes the leading number of parameter 140's reply; the control accepts only 20 to
-        ' 2000, its designer Minimum and Maximum.
-        UpDownSpeed.Value = CDec(Val(GeminiGetNative(140, "")))
+        ' 2000, its designer Minimum and Maximum, so a reply outside them shows the nearer one.
+        UpDownSpeed.Value = Math.Min(Math.Max(CDec(Val(GeminiGetNative(140, ""))), UpDownSpeed.Minimum), UpDownSpeed.Maximum)
 
     End Sub
     '

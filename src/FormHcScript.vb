@@ -37,6 +37,7 @@ Public Class FormHcScript
         '
         ' Questa procedura emula il comportamento della HC
         '
+        ' Takes the ignored replies to :HC1# and :HC0#; Val reads a "TimeOut" of a silent mount as 0.
         Dim liCnt As Integer = 0
         ' Holds the last display text returned by the controller. Every wait loop compares against
         ' this value, so it must be reassigned after each command.
@@ -49,7 +50,7 @@ Public Class FormHcScript
         TimerScript.Enabled = False
         '
         ' Si blocca l'Interrupt dall'NCU
-        liCnt = GeminiGetLxChar(":HC1#")
+        liCnt = Val(GeminiGetLxChar(":HC1#"))
         lsHcStatus = ""
         '
         ' Si imposta la stringa di ricerca
@@ -3888,7 +3889,7 @@ Public Class FormHcScript
         '
         ' END ********************************************************************************
         '
-        liCnt = GeminiGetLxChar(":HC0#")
+        liCnt = Val(GeminiGetLxChar(":HC0#"))
         ' Closing from inside the tick works because the timer is already off and no further tick
         ' can arrive. The Exit Sub that follows keeps the normal path from running on into
         ' G_GOTO_END, which would send ":HC0#" and call Close a second time.
@@ -3899,7 +3900,7 @@ Public Class FormHcScript
 G_GOTO_END:
         ' Sent on the cancel path as well, so the ":HC1#" from the start of the tick is always
         ' matched by ":HC0#".
-        liCnt = GeminiGetLxChar(":HC0#")
+        liCnt = Val(GeminiGetLxChar(":HC0#"))
         Close()
         Exit Sub
     End Sub

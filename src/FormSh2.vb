@@ -27,6 +27,8 @@ Public Class FormSh2
         f.Close()
 
         ComboBoxStarName.SelectedItem = GetSetting("AstroGemini", "5.0", "Sh2", "Sh2-001")
+        ' A saved name that the file no longer holds selects the first entry instead of none.
+        If ComboBoxStarName.SelectedIndex < 0 AndAlso ComboBoxStarName.Items.Count > 0 Then ComboBoxStarName.SelectedIndex = 0
     End Sub
 
     Private Sub ButtonGoTo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonGoTo.Click

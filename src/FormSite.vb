@@ -138,7 +138,7 @@ Public Class FormSite
         CrunchWriter.WriteLine("<Document>")
         CrunchWriter.WriteLine("<name>Siti Osservativi di AstroGemini</name>")
         CrunchWriter.WriteLine("<Placemark>")
-        CrunchWriter.WriteLine("<name>" & TextLine & "</name>")
+        CrunchWriter.WriteLine("<name>" & System.Security.SecurityElement.Escape(TextLine) & "</name>")
         CrunchWriter.WriteLine("<Point>")
         'Controllo sulla quota sul livello dei vari mari
         'Google Earth utilizza un modello geoplogico
@@ -245,6 +245,10 @@ Public Class FormSite
                     Header = True
                 Case "</placemark>"
                     Header = False
+                    ' A placemark that gave a name without one-line coordinates, or coordinates
+                    ' without a name, loses that entry, so the two lists stay in step.
+                    If Array_SiteNames.Count > Array_Coordinates.Count Then Array_SiteNames.RemoveAt(Array_SiteNames.Count - 1)
+                    If Array_Coordinates.Count > Array_SiteNames.Count Then Array_Coordinates.RemoveAt(Array_Coordinates.Count - 1)
                 Case "</kml>"
                     Exit Do
                 Case Else
@@ -254,9 +258,10 @@ Public Class FormSite
                         S1 = TextLine
                         S1 = Replace(S1, "<NAME>", "", Compare:=vbTextCompare)
                         S1 = Replace(S1, "</NAME>", "", Compare:=vbTextCompare)
+                        S1 = System.Net.WebUtility.HtmlDecode(S1)
                         Array_SiteNames.Add(S1)
                     End If
-                    If Header And (Strings.Left(TextLine, 13) = "<coordinates>") Then
+                    If Header And (Strings.Left(TextLine, 13) = "<coordinates>") And (InStr(TextLine, "</coordinates>", CompareMethod.Text) > 0) Then
                         S1 = TextLine
                         S1 = Replace(S1, "<COORDINATES>", "", Compare:=vbTextCompare)
                         S1 = Replace(S1, "</COORDINATES>", "", Compare:=vbTextCompare)
@@ -284,11 +289,11 @@ Public Class FormSite
         End Select
 
         ' G_SiteIndex indexes both lists, so they must hold one entry per site in the same order.
-        ' The coordinates text is expected as "lon,lat,alt".
+        ' The coordinates text is expected as "lon,lat,alt"; without the altitude it is 0.
         ArrX = Split(Array_Coordinates.Item(G_SiteIndex), ",")
         Lon = Val(ArrX(0))
         Lat = Val(ArrX(1))
-        UpDownElevation.Value = Val(ArrX(2))
+        If UBound(ArrX) >= 2 Then UpDownElevation.Value = Val(ArrX(2)) Else UpDownElevation.Value = 0
 
         'Calcola il valore della Latitudine
         RadioButtonS.Checked = (Lat < 0)    'Imposta i pulsanti radio per Nord - Sud
@@ -518,7 +523,9 @@ Public Class FormSite
         End If
         Lat = Math.Abs(Lat)
         ' Builds sign, two-digit degrees, "*" and whole minutes. For example 45.5125 gives "+45",
-        ' then 0.5125*60 = 30.75, and Format rounds it to "*31". Seconds are not sent.
+        ' then 0.5125*60 = 30.75, which rounds to "*31". Seconds are not sent. The rounding to
+        ' whole minutes comes first, so that 59.5 minutes or more carry into the degrees.
+        Lat = Math.Round(Lat * 60, MidpointRounding.AwayFromZero) / 60
         Latx = Latx & Format(Int(Lat), "00")
         Lat = Lat - Int(Lat)
         Lat = Lat * 60
@@ -533,6 +540,7 @@ Public Class FormSite
         Lon = Math.Abs(Lon)
         ' Longitude uses three degree digits. For example 9.19 East gives "-009", then 0.19*60 =
         ' 11.4, which becomes "*11".
+        Lon = Math.Round(Lon * 60, MidpointRounding.AwayFromZero) / 60
         Lonx = Lonx & Format(Int(Lon), "000")
         Lon = Lon - Int(Lon)
         Lon = Lon * 60

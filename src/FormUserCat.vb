@@ -8,10 +8,10 @@ Public Class FormUserCat
         Dim s As String
 
         ' :Os# restarts the listing and each :Or# returns the next entry or END. This first read
-        ' only tests for an empty catalogue.
+        ' only tests for an empty catalogue. A read that times out ends the listing as END does.
         FormGemini.SerialPortGemini.Write(":Os#")
         s = GeminiGetLx(":Or#")
-        If s <> "END" Then
+        If s <> "END" And s <> "TimeOut" Then
             ComboBoxStarName.Items.Clear()
             Ar.Clear()
             Dec.Clear()
@@ -20,7 +20,7 @@ Public Class FormUserCat
             FormGemini.SerialPortGemini.Write(":Os#")
             Do
                 s = GeminiGetLx(":Or#")
-                If s = "END" Then Exit Do
+                If s = "END" Or s = "TimeOut" Then Exit Do
 
                 Dim Item() As String
                 Item = Split(s, ",")

@@ -29,6 +29,8 @@ Public Class FormWDS
         InStream.Close()
         ' A saved name that is not in the list leaves nothing selected.
         ComboBoxStarName.SelectedItem = GetSetting("AstroGemini", "5.0", "WDS", "00000+3852")
+        ' A saved name that the file no longer holds selects the first entry instead of none.
+        If ComboBoxStarName.SelectedIndex < 0 AndAlso ComboBoxStarName.Items.Count > 0 Then ComboBoxStarName.SelectedIndex = 0
     End Sub
 
     Private Sub ButtonGoTo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonGoTo.Click

@@ -107,10 +107,11 @@ Module Globali
         FormGemini.SerialPortGemini.Write(NativeCommand)
         Try
             GeminiGetNative = FormGemini.SerialPortGemini.ReadTo("#")
+            ' The checksum that ends a reply is dropped; the timeout marker below stays whole.
+            If Len(GeminiGetNative) > 0 Then GeminiGetNative = Left(GeminiGetNative, Len(GeminiGetNative) - 1)
         Catch ex As System.TimeoutException
             GeminiGetNative = "TimeOut"
         End Try
-        GeminiGetNative = Left(GeminiGetNative, Len(GeminiGetNative) - 1)
     End Function
 
     ''' <summary>
@@ -233,7 +234,7 @@ Module Globali
 
     ''' <summary>
     ''' Presses an emulated hand-controller key, releases it with ":k@#" after 100 ms, then collects
-    ''' display text. Only byte 25 ends the loop, and timeouts keep it waiting.
+    ''' display text. Byte 25 ends the loop; timeouts keep it waiting, until a cancel is asked for.
     ''' </summary>
     Public Function GeminiHcCommand(ByVal Command As String) As String
         Dim n As Integer
@@ -279,7 +280,8 @@ Module Globali
             Try
                 n = CInt(FormGemini.SerialPortGemini.ReadByte) Mod 128
             Catch ex As System.TimeoutException
-                n = 0
+                ' A silent mount ends the wait once Cancel has been pressed, as byte 25 would.
+                If G_HcCancel Then n = 25 Else n = 0
             End Try
             Select Case n
                 ' CR, LF and FF start a new line, so only the text after the last one is returned.

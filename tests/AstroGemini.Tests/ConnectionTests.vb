@@ -62,6 +62,13 @@ Public Class ConnectionTests
         Assert.Same(Main.ImageListLed.Images("LedGreen").GetType(), Main.PictureBoxTrack.Image.GetType())
         Assert.Equal("LedGreen", Main.ButtonConnect.ImageKey)
         Assert.Equal("1", GetSetting("AstroLink", "AstroGemini", "Connected", ""))
+        ' A controller silent for a poll shows Offline; when it answers again the window is usable.
+        StandIn.Signal("STOP")
+        Dim offline As Boolean = Pump(Function() Main.StatusConnect.Text = "Offline", 10)
+        StandIn.Signal("CONT")
+        Assert.True(offline)
+        Assert.True(Pump(Function() Main.StatusConnect.Text = "Online" AndAlso Not G_FirstLoop, 20))
+        Assert.True(Main.GroupBoxManual.Enabled AndAlso Main.MenuGotoSpeed.Enabled)
         Disconnect()
         Assert.Equal("-", Main.StatusAr.Text)
         Assert.Equal("LedRed", Main.ButtonConnect.ImageKey)

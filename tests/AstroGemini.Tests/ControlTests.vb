@@ -118,6 +118,12 @@ Public Class ControlTests
                           End Sub, "ButtonCancel")
         Main.MenuAlarm.PerformClick()
         Assert.Equal({"1500", "42", "21:30:5 True"}, shown.ToArray())
+        ' A speed outside the dialog's 20 to 2000 opens at the nearer limit.
+        GeminiSetNative(140, "5")
+        OkOn("FormGotoSpeed", Sub(f) shown.Add(CType(f, FormGotoSpeed).UpDownSpeed.Value.ToString), "ButtonCancel")
+        Main.MenuGotoSpeed.PerformClick()
+        GeminiSetNative(140, "1500")
+        Assert.Equal("20", shown.Last())
     End Sub
 
     ' Job 11: add star needs a target; sync on it; show, edit and reset the parameters.

@@ -69,6 +69,18 @@ Public Class GotoTests
             Dim count As Integer = File.ReadAllLines(Mid(entry.Value(0), 5).Replace("Messier", "M") & ".txt").Length - 1
             Assert.Equal(entry.Value(2) & " of " & count, shown(0))
         Next
+        ' A saved name that the file no longer holds: the first entry is selected, Go To takes it
+        ' (the goto itself is not started) and closing keeps it.
+        SaveSetting("AstroGemini", "5.0", "BrightStar", "Nessuna")
+        Dim first As String = File.ReadAllLines("BrightStars.txt")(0)
+        Dim picked As List(Of String) = WhenShown("FormBrightStars", Function(f)
+                                                                       CType(f, FormBrightStars).ButtonGoTo.PerformClick()
+                                                                       G_NextAction = ""
+                                                                       Return G_ObjectName & " " & G_ObjectAr
+                                                                   End Function)
+        Main.MenuBrightStars.PerformClick()
+        Assert.Equal(Trim(Strings.Left(first, 15)) & " " & Mid(first, 16, 8), picked(0))
+        Assert.Equal(Trim(Strings.Left(first, 15)), GetSetting("AstroGemini", "5.0", "BrightStar", ""))
     End Sub
 
 End Class

@@ -6,8 +6,13 @@ Public Class HandControllerTests
         GeminiSetNative(140, "800")
     End Sub
 
-    ''' <summary>Runs Goto > Jupiter with the site at a pole; returns the texts the script showed.</summary>
-    Private Shared Function GotoJupiterFrom(ByVal latitude As String, Optional ByVal cancelOnGoto As Boolean = False) As List(Of String)
+    Private Shared SilentSince As Date
+
+    ''' <summary>
+    ''' Runs Goto > Jupiter with the site at a pole; returns the texts the script showed. With
+    ''' silent, the mount falls silent when the goto shows, before the Cancel.
+    ''' </summary>
+    Private Shared Function GotoJupiterFrom(ByVal latitude As String, Optional ByVal cancelOnGoto As Boolean = False, Optional ByVal silent As Boolean = False) As List(Of String)
         GeminiGetLxChar(":St" & latitude & "#")
         Dim texts As New List(Of String)
         Dim script As FormHcScript = AstroGemini.My.MyProject.Forms.FormHcScript
@@ -18,7 +23,13 @@ Public Class HandControllerTests
                                 End Sub
         Dim watch As EventHandler = Sub()
                                         texts.Add(script.TextBoxDisplay.Text)
-                                        If cancelOnGoto AndAlso script.TextBoxDisplay.Text.StartsWith("GOTO") Then cancel.Start()
+                                        If cancelOnGoto AndAlso script.TextBoxDisplay.Text.StartsWith("GOTO") Then
+                                            If silent Then
+                                                StandIn.Signal("STOP")
+                                                SilentSince = Now
+                                            End If
+                                            cancel.Start()
+                                        End If
                                     End Sub
         AddHandler script.TextBoxDisplay.TextChanged, watch
         Main.MenuJupiter.PerformClick()
@@ -68,6 +79,22 @@ Public Class HandControllerTests
         Assert.NotEqual("S", GeminiGetLxChar(":Gv#"))
         Dim trace As String = StandIn.Received().Substring(mark).Replace(vbCr, "")
         Assert.Matches(":kA\n:k@\n(:kA\n:k@\n)*:HC0\n", trace)
+        ' A mount that falls silent during the goto: Cancel still ends the script, within its
+        ' read timeouts; the mount is heard again after 10 s in any case.
+        Dim wake As New Timer With {.Interval = 10000}
+        AddHandler wake.Tick, Sub()
+                                  wake.Stop()
+                                  StandIn.Signal("CONT")
+                              End Sub
+        wake.Start()
+        GotoJupiterFrom(If(north.Last() = "BELOW HORIZON !", "-89*59", "+89*59"), True, True)
+        Dim took As Double = (Now - SilentSince).TotalSeconds
+        wake.Stop()
+        StandIn.Signal("CONT")
+        ' What the mount answers once heard again is dropped, as the program's next command would.
+        Pump(Function() False, 2)
+        Main.SerialPortGemini.DiscardInBuffer()
+        Assert.True(took < 5, "the script ended " & took & " s after the mount fell silent")
     End Sub
 
     ' Job 19: Set Park makes the current position home; Park > Home returns there.

@@ -39,6 +39,19 @@ Public Class SiteTests
         File.WriteAllText(two, "<kml>" & vbLf & Placemark("Uno", "7.5,44.25,300") & vbLf & Placemark("Due", "-3.75,40.5,650") & vbLf & "</kml>")
         Dim none As String = Path.GetTempFileName()
         File.WriteAllText(none, "<kml>" & vbLf & "<Document>" & vbLf & "</Document>" & vbLf & "</kml>")
+        ' A path, whose coordinates take several lines, is no site; a point may have no altitude.
+        Dim odd As String = Path.GetTempFileName()
+        File.WriteAllText(odd, "<kml>" & vbLf & "<Placemark>" & vbLf & "<name>Percorso</name>" & vbLf & "<LineString>" & vbLf & "<coordinates>" & vbLf &
+                          "9.1,45.4,0 9.2,45.5,0" & vbLf & "</coordinates>" & vbLf & "</LineString>" & vbLf & "</Placemark>" & vbLf &
+                          Placemark("Uno", "7.5,44.25,300") & vbLf & Placemark("Campo", "-3.75,40.5") & vbLf & "</kml>")
+        Dim listed As New List(Of String)
+        Dim pickSecond As Func(Of Form, String) = Function(l)
+                                                      Dim list As FormSiteList = CType(l, FormSiteList)
+                                                      listed.Add(String.Join(",", list.ComboBoxSites.Items.Cast(Of String)))
+                                                      list.ComboBoxSites.SelectedIndex = 1
+                                                      list.ButtonOk.PerformClick()
+                                                      Return ""
+                                                  End Function
         Dim seen As New List(Of String)
         Dim messages As List(Of String) = Nothing
         WhenShown("FormSite", Function(f)
@@ -53,12 +66,11 @@ Public Class SiteTests
                                   site.MenuLoadSite.PerformClick()
                                   seen.Add(Shown(site))
                                   ChooseFile(site.OpenFileSite, two)
-                                  WhenShown("FormSiteList", Function(l)
-                                                                Dim list As FormSiteList = CType(l, FormSiteList)
-                                                                list.ComboBoxSites.SelectedIndex = 1
-                                                                list.ButtonOk.PerformClick()
-                                                                Return ""
-                                                            End Function)
+                                  WhenShown("FormSiteList", pickSecond)
+                                  site.MenuLoadSite.PerformClick()
+                                  seen.Add(Shown(site))
+                                  ChooseFile(site.OpenFileSite, odd)
+                                  WhenShown("FormSiteList", pickSecond)
                                   site.MenuLoadSite.PerformClick()
                                   seen.Add(Shown(site))
                                   ChooseFile(site.OpenFileSite, none)
@@ -70,13 +82,39 @@ Public Class SiteTests
                                   Return ""
                               End Function)
         Main.MenuGeo.PerformClick()
-        Assert.Equal({"45 45N 9 15E 120", "40 30N 3 45W 650"}, seen.ToArray())
+        Assert.Equal({"45 45N 9 15E 120", "40 30N 3 45W 650", "40 30N 3 45W 0"}, seen.ToArray())
+        Assert.Equal({"Uno,Due", "Uno,Campo"}, listed.ToArray())
         Assert.Equal({"Operazione annullata.|Questo file non contiene delle coordinate."}, messages.ToArray())
         Assert.Equal("45.75", GetSetting("AstroGemini", "5.0", "Latitude", ""))
         NextPoll()
         NextPoll()
         Assert.Equal("+45*45", GeminiGetLx(":Gt#"))
         Assert.Equal("-009*15", GeminiGetLx(":Gg#"))
+    End Sub
+
+    ' Job 24: minutes that round to 60 carry into the degrees, both when the site is stored in a
+    ' memory and when the closed dialog has it sent.
+    <Fact>
+    Public Sub MinutesThatRoundToSixtyCarryIntoTheDegrees()
+        Dim mark As Integer = StandIn.Received().Length
+        WhenShown("FormSite", Function(f)
+                                  Dim site As FormSite = CType(f, FormSite)
+                                  site.UpDownLatDeg.Value = 45 : site.UpDownLatMin.Value = 59 : site.UpDownLatSec.Value = 45 : site.RadioButtonN.Checked = True
+                                  site.UpDownLonDeg.Value = 9 : site.UpDownLonMin.Value = 59 : site.UpDownLonSec.Value = 45 : site.RadioButtonE.Checked = True
+                                  Answer(DialogResult.OK)
+                                  WhenShown("FormStoreSite", Function(s)
+                                                                 CType(s, FormStoreSite).ButtonCancel.PerformClick()
+                                                                 Return ""
+                                                             End Function)
+                                  site.MenuStoreSite.PerformClick()
+                                  site.ButtonOk.PerformClick()
+                                  Return ""
+                              End Function)
+        Main.MenuGeo.PerformClick()
+        NextPoll()
+        NextPoll()
+        Dim sent() As String = StandIn.Received().Substring(mark).Replace(vbCr, "").Split(vbLf(0)).Where(Function(l) l.StartsWith(":St") OrElse l.StartsWith(":Sg")).ToArray()
+        Assert.Equal({":Sg-010*00", ":St+46*00", ":Sg-010*00", ":St+46*00"}, sent)
     End Sub
 
     ' Job 24: store into a memory with a name, recall it later, and import from the controller.

@@ -20,6 +20,11 @@ Public Class StandIn
         End SyncLock
     End Function
 
+    ''' <summary>Stops ("STOP") or resumes ("CONT") the stand-in's process, as a mount that falls silent.</summary>
+    Public Shared Sub Signal(ByVal name As String)
+        Process.Start("pkill", "-" & name & " -f ""^mono .*GeminiStandIn.exe""").WaitForExit()
+    End Sub
+
     Public Sub New()
         Me.New("--online")
     End Sub
