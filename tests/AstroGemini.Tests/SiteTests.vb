@@ -124,8 +124,8 @@ Public Class SiteTests
         Dim seen As New List(Of String)
         WhenShown("FormSite", Function(f)
                                   Dim site As FormSite = CType(f, FormSite)
-                                  site.UpDownLatDeg.Value = 41 : site.UpDownLatMin.Value = 54 : site.RadioButtonN.Checked = True
-                                  site.UpDownLonDeg.Value = 12 : site.UpDownLonMin.Value = 30 : site.RadioButtonE.Checked = True
+                                  site.UpDownLatDeg.Value = 41 : site.UpDownLatMin.Value = 54 : site.UpDownLatSec.Value = 0 : site.RadioButtonN.Checked = True
+                                  site.UpDownLonDeg.Value = 12 : site.UpDownLonMin.Value = 30 : site.UpDownLonSec.Value = 0 : site.RadioButtonE.Checked = True
                                   Answer(DialogResult.OK)
                                   WhenShown("FormStoreSite", Function(s)
                                                                  Dim store As FormStoreSite = CType(s, FormStoreSite)
