@@ -1,4 +1,0 @@
-Partial Class FormGemini
-    Inherits System.Windows.Forms.Form
-
-End Class
