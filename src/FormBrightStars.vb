@@ -1,7 +1,7 @@
 Imports System.IO
 
 Public Class FormBrightStars
-    Private BrightStars As New ArrayList
+    Private Coordinates As New ArrayList
 
     Private Sub FormBrightStars_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         ' Saved on any close, Cancel included; Load preselects it next time.
@@ -13,14 +13,14 @@ Public Class FormBrightStars
         Dim currLine As String
 
         ComboBoxStarName.Items.Clear()
-        BrightStars.Clear()
+        Coordinates.Clear()
         Do
             currLine = myFile.ReadLine
             ' Reading stops at end of file or at a line reading END.
             If currLine Is Nothing OrElse currLine = "END" Then Exit Do
             ' Names and coordinates are added in step, so SelectedIndex addresses both lists.
             ComboBoxStarName.Items.Add(Trim(Microsoft.VisualBasic.Left(currLine, 15)))
-            BrightStars.Add(Mid(currLine, 16))
+            Coordinates.Add(Mid(currLine, 16))
         Loop
         myFile.Close()
         ComboBoxStarName.SelectedItem = GetSetting("AstroGemini", "5.0", "BrightStar", "Polaris")
@@ -31,8 +31,8 @@ Public Class FormBrightStars
     Private Sub ButtonGoTo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonGoTo.Click
         G_ObjectName = ComboBoxStarName.SelectedItem
         ' Characters 16 to 23 of the file line go to G_ObjectAr, the rest to G_ObjectDec.
-        G_ObjectAr = Mid(BrightStars(ComboBoxStarName.SelectedIndex), 1, 8)
-        G_ObjectDec = Mid(BrightStars(ComboBoxStarName.SelectedIndex), 9)
+        G_ObjectAr = Mid(Coordinates(ComboBoxStarName.SelectedIndex), 1, 8)
+        G_ObjectDec = Mid(Coordinates(ComboBoxStarName.SelectedIndex), 9)
         G_NextAction = "goto object"
         Close()
     End Sub

@@ -1,29 +1,27 @@
 Public Class FormLDN
-    Dim BrightStars As New ArrayList
+    Dim Coordinates As New ArrayList
 
-    Private Sub FormBrightStars_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub FormLDN_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
 
         SaveSetting("AstroGemini", "5.0", "LDN", CStr(ComboBoxStarName.SelectedItem))
     End Sub
 
-    Private Sub FormBrightStars_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
-        Dim File As New IO.StreamReader("LDN.txt")
-        Dim S1 As String
-        Dim R1 As String
+    Private Sub FormLDN_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        Dim InputFile As New IO.StreamReader("LDN.txt")
+        Dim InputLine As String
         ComboBoxStarName.Items.Clear()
-        BrightStars.Clear()
+        Coordinates.Clear()
 
         ' Stops at end of file or at a line that is exactly END.
         Do
-            R1 = File.ReadLine
-            If R1 Is Nothing OrElse R1 = "END" Then Exit Do
+            InputLine = InputFile.ReadLine
+            If InputLine Is Nothing OrElse InputLine = "END" Then Exit Do
             ' Columns 1-15 hold the name, trimmed so the saved setting matches it.
-            S1 = Trim(Strings.Left(R1, 15))
-            ComboBoxStarName.Items.Add(S1)
+            ComboBoxStarName.Items.Add(Trim(Strings.Left(InputLine, 15)))
             ' Kept at the same index as its name, which SelectedIndex relies on.
-            BrightStars.Add(Mid(R1, 16))
+            Coordinates.Add(Mid(InputLine, 16))
         Loop
-        File.Close()
+        InputFile.Close()
         ComboBoxStarName.SelectedItem = GetSetting("AstroGemini", "5.0", "LDN", "LDN2")
         ' A saved name that the file no longer holds selects the first entry instead of none.
         If ComboBoxStarName.SelectedIndex < 0 AndAlso ComboBoxStarName.Items.Count > 0 Then ComboBoxStarName.SelectedIndex = 0
@@ -31,8 +29,8 @@ Public Class FormLDN
     Private Sub ButtonGoTo_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonGoTo.Click
         G_ObjectName = CType(ComboBoxStarName.SelectedItem, String)
         ' Characters 1-8 are RA and the rest Dec, i.e. line columns 16-23 and 24 onward.
-        G_ObjectAr = Mid(CType(BrightStars(ComboBoxStarName.SelectedIndex), String), 1, 8)
-        G_ObjectDec = Mid(CType(BrightStars(ComboBoxStarName.SelectedIndex), String), 9)
+        G_ObjectAr = Mid(CType(Coordinates(ComboBoxStarName.SelectedIndex), String), 1, 8)
+        G_ObjectDec = Mid(CType(Coordinates(ComboBoxStarName.SelectedIndex), String), 9)
         G_NextAction = "goto object"
         Me.Close()
     End Sub

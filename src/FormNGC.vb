@@ -1,29 +1,29 @@
 Imports System.Math
 Imports System.IO
 ''' <summary>
-''' Each combo item and its entry in BrightStars share the same index, which is how the Go To button
+''' Each combo item and its entry in Coordinates share the same index, which is how the Go To button
 ''' finds the coordinates.
 ''' </summary>
 Public Class FormNGC
-    Dim BrightStars As New ArrayList
-    Private Sub FormBrightStars_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Dim Coordinates As New ArrayList
+    Private Sub FormNGC_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         SaveSetting("AstroGemini", "5.0", "NGC", ComboBoxStarName.SelectedItem)
     End Sub
-    Private Sub FormBrightStars_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
-        Dim BsFile As New StreamReader("NGC.txt")
-        Dim StarInput As String
+    Private Sub FormNGC_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+        Dim InputFile As New StreamReader("NGC.txt")
+        Dim InputLine As String
         ComboBoxStarName.Items.Clear()
-        BrightStars.Clear()
+        Coordinates.Clear()
         Do
-            StarInput = BsFile.ReadLine
+            InputLine = InputFile.ReadLine
             ' Reading stops at end of file or at a line reading "END"; any lines after it are
             ' ignored.
-            If StarInput Is Nothing OrElse StarInput = "END" Then Exit Do
+            If InputLine Is Nothing OrElse InputLine = "END" Then Exit Do
             ' Columns 1-15 hold the name and everything from column 16 on holds the coordinates.
-            ComboBoxStarName.Items.Add(Trim(Microsoft.VisualBasic.Left(StarInput, 15)))
-            BrightStars.Add(Microsoft.VisualBasic.Mid(StarInput, 16))
+            ComboBoxStarName.Items.Add(Trim(Microsoft.VisualBasic.Left(InputLine, 15)))
+            Coordinates.Add(Microsoft.VisualBasic.Mid(InputLine, 16))
         Loop
-        BsFile.Close()
+        InputFile.Close()
         ComboBoxStarName.SelectedItem = GetSetting("AstroGemini", "5.0", "NGC", "NGC1")
         ' A saved name that the file no longer holds selects the first entry instead of none.
         If ComboBoxStarName.SelectedIndex < 0 AndAlso ComboBoxStarName.Items.Count > 0 Then ComboBoxStarName.SelectedIndex = 0
@@ -31,8 +31,8 @@ Public Class FormNGC
     Private Sub ButtonGoTo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonGoTo.Click
         G_ObjectName = ComboBoxStarName.SelectedItem
         ' The first 8 characters of the stored tail are the RA and the rest is the Dec.
-        G_ObjectAr = Mid(BrightStars.Item(ComboBoxStarName.SelectedIndex), 1, 8)
-        G_ObjectDec = Mid(BrightStars.Item(ComboBoxStarName.SelectedIndex), 9)
+        G_ObjectAr = Mid(Coordinates.Item(ComboBoxStarName.SelectedIndex), 1, 8)
+        G_ObjectDec = Mid(Coordinates.Item(ComboBoxStarName.SelectedIndex), 9)
         ' Only this button sets G_NextAction; Cancel leaves it unchanged.
         G_NextAction = "goto object"
         Me.Close()

@@ -5,13 +5,13 @@ Imports System.IO
 ''' </summary>
 Public Class FormPN
 
-    Private BrightStars As New ArrayList
+    Private Coordinates As New ArrayList
 
-    Private Sub FormBrightStars_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub FormPN_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         SaveSetting("AstroGemini", "5.0", "PN", ComboBoxStarName.SelectedItem)
     End Sub
 
-    Private Sub FormBrightStars_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub FormPN_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Dim InputFile As StreamReader
         Dim InputLine As String
 
@@ -21,7 +21,7 @@ Public Class FormPN
 
         'Annullo la lista.
         ComboBoxStarName.Items.Clear()
-        BrightStars.Clear()
+        Coordinates.Clear()
 
         Do 'Continuo a leggere...
             InputLine = InputFile.ReadLine
@@ -29,9 +29,9 @@ Public Class FormPN
                 Exit Do
             End If
             ComboBoxStarName.Items.Add(Trim(Strings.Left(InputLine, 15)))
-            ' BrightStars stays index-aligned with the combo items; characters 1-15 hold the name,
+            ' Coordinates stays index-aligned with the combo items; characters 1-15 hold the name,
             ' the rest the coordinates.
-            BrightStars.Add(Mid(InputLine, 16))
+            Coordinates.Add(Mid(InputLine, 16))
         Loop 'Fine lettura della lista.
         InputFile.Close()
 
@@ -44,8 +44,8 @@ Public Class FormPN
         G_ObjectName = ComboBoxStarName.SelectedItem
         ' In the data part, characters 1-8 are right ascension and character 9 onward is
         ' declination.
-        G_ObjectAr = Mid(BrightStars(ComboBoxStarName.SelectedIndex), 1, 8)
-        G_ObjectDec = Mid(BrightStars(ComboBoxStarName.SelectedIndex), 9)
+        G_ObjectAr = Mid(Coordinates(ComboBoxStarName.SelectedIndex), 1, 8)
+        G_ObjectDec = Mid(Coordinates(ComboBoxStarName.SelectedIndex), 9)
         G_NextAction = "goto object"
         Me.Close()
     End Sub

@@ -2,14 +2,14 @@ Imports System.IO
 
 Public Class FormSh2
 
-    Private BrightStars As New ArrayList
+    Private Coordinates As New ArrayList
 
-    Private Sub FormBrightStars_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub FormSh2_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         ' Runs on every close, so Cancel saves the selection too.
         SaveSetting("AstroGemini", "5.0", "Sh2", CType(ComboBoxStarName.SelectedItem, String))
     End Sub
 
-    Private Sub FormBrightStars_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FormSh2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim f As StreamReader
         Dim line As String
 
@@ -17,12 +17,12 @@ Public Class FormSh2
         ' file must end with an "END" line.
         f = New StreamReader("Sh2.txt")
         ComboBoxStarName.Items.Clear()
-        BrightStars.Clear()
+        Coordinates.Clear()
         Do
             line = f.ReadLine()
             If line = "END" Then Exit Do
             ComboBoxStarName.Items.Add(Trim(Strings.Left(line, 15)))
-            BrightStars.Add(Mid$(line, 16))
+            Coordinates.Add(Mid$(line, 16))
         Loop
         f.Close()
 
@@ -35,8 +35,8 @@ Public Class FormSh2
         G_ObjectName = CType(ComboBoxStarName.SelectedItem, String)
         ' Right ascension is the first 8 characters, declination the rest; both lists share the
         ' combo box index.
-        G_ObjectAr = Mid$(CType(BrightStars(ComboBoxStarName.SelectedIndex), String), 1, 8)
-        G_ObjectDec = Mid$(CType(BrightStars(ComboBoxStarName.SelectedIndex), String), 9)
+        G_ObjectAr = Mid$(CType(Coordinates(ComboBoxStarName.SelectedIndex), String), 1, 8)
+        G_ObjectDec = Mid$(CType(Coordinates(ComboBoxStarName.SelectedIndex), String), 9)
 
         G_NextAction = "goto object"
         Me.Close()

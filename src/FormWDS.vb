@@ -1,15 +1,15 @@
 Imports System.IO
 ''' <summary>
-''' Combo items and BrightStars are filled in step, so one index serves both.
+''' Combo items and Coordinates are filled in step, so one index serves both.
 ''' </summary>
 Public Class FormWDS
-    Dim BrightStars As New ArrayList
+    Dim Coordinates As New ArrayList
 
-    Private Sub FormBrightStars_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub FormWDS_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         SaveSetting("AstroGemini", "5.0", "WDS", CStr(ComboBoxStarName.SelectedItem))
     End Sub
 
-    Private Sub FormBrightStars_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FormWDS_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim DataRecord As String
         Dim InStream As StreamReader
 
@@ -17,17 +17,16 @@ Public Class FormWDS
         ' stops the load.
         InStream = New StreamReader("WDS.txt")
         ComboBoxStarName.Items.Clear()
-        BrightStars.Clear()
+        Coordinates.Clear()
         Do
             DataRecord = InStream.ReadLine
             If DataRecord Is Nothing OrElse DataRecord = "END" Then
                 Exit Do
             End If
             ComboBoxStarName.Items.Add(Trim(Microsoft.VisualBasic.Left(DataRecord, 15)))
-            BrightStars.Add(Mid(DataRecord, 16))
+            Coordinates.Add(Mid(DataRecord, 16))
         Loop
         InStream.Close()
-        ' A saved name that is not in the list leaves nothing selected.
         ComboBoxStarName.SelectedItem = GetSetting("AstroGemini", "5.0", "WDS", "00000+3852")
         ' A saved name that the file no longer holds selects the first entry instead of none.
         If ComboBoxStarName.SelectedIndex < 0 AndAlso ComboBoxStarName.Items.Count > 0 Then ComboBoxStarName.SelectedIndex = 0
@@ -39,8 +38,8 @@ Public Class FormWDS
         End If
         G_ObjectName = ComboBoxStarName.SelectedItem
         ' Columns 16-23 of the record are right ascension, and declination follows.
-        G_ObjectAr = Mid(BrightStars.Item(ComboBoxStarName.SelectedIndex), 1, 8)
-        G_ObjectDec = Mid(BrightStars.Item(ComboBoxStarName.SelectedIndex), 9)
+        G_ObjectAr = Mid(Coordinates.Item(ComboBoxStarName.SelectedIndex), 1, 8)
+        G_ObjectDec = Mid(Coordinates.Item(ComboBoxStarName.SelectedIndex), 9)
         G_NextAction = "goto object"
         Me.Close()
     End Sub
