@@ -83,7 +83,7 @@ Partial Public Class FormGemini
         ' The registry does not hold the up-down value as shown. It holds that value multiplied by
         ' C_OneTrack, also written with a decimal point. Code that reads GuideRate back must
         ' divide by C_OneTrack to recover the control value.
-        SaveSetting("AstroLink", "AstroGemini", "GuideRate", Replace(CDbl(UpDownGuiding.Value * C_OneTrack).ToString, ",", "."))
+        SaveSetting("AstroLink", "AstroGemini", "GuideRate", Replace((UpDownGuiding.Value * C_OneTrack).ToString, ",", "."))
     End Sub
 
     Private Sub UpDownCentering_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UpDownCentering.ValueChanged
@@ -461,7 +461,7 @@ Partial Public Class FormGemini
         ' The firmware date reply is split by fixed position: characters 1-2 are the month, 4-5
         ' the day and 7-10 the year. Val returns 0 for text that does not start with a number, so
         ' a short or non-numeric reply still builds a date here instead of throwing.
-        Dim DataRelease As Date = DateSerial(CInt(Val((Mid$(Date1, 7, 4)))), (CInt(Val(Mid$(Date1, 1, 2)))), (CInt(Val(Mid$(Date1, 4, 2)))))
+        Dim DataRelease As Date = DateSerial(CInt(Val(Mid$(Date1, 7, 4))), CInt(Val(Mid$(Date1, 1, 2))), CInt(Val(Mid$(Date1, 4, 2))))
         Temp = "Prodotto: " & Model & vbCrLf
         Temp = Temp & "Versione: " & Version & vbCrLf
         Temp = Temp & "Rilascio: " & FormatDateTime(DataRelease, vbLongDate) & " - " & Date2
@@ -482,7 +482,7 @@ Partial Public Class FormGemini
         Dim Temp As Integer = MsgBox("La montatura inizierà uno spostamento ad X di 5 minuti d'arco ad un quarto della velocità di centratura.", MsgBoxStyle.Information + MsgBoxStyle.OkCancel, "Movimento di ricerca.")
         If Temp = MsgBoxResult.Cancel Then Exit Sub
         TimerCheckStatus.Enabled = False
-        Dim Retour As String = GeminiGetLxChar(":MF0#")
+        GeminiGetLxChar(":MF0#")
         TimerCheckStatus.Enabled = True
     End Sub
 

@@ -15,15 +15,16 @@ Partial Public Class FormGemini
         Dim strTmp As String
         Dim varSet As String
         Dim dtNow As Date
-        Dim msg As String
-        Dim strDms As String
+        Dim strLonDms As String
+        Dim strLatDms As String
+        Dim userLat As Double
         Dim userLong As Double
-        Dim dblTmp As Double
 
 
         ' The timer stays off for the whole tick because several branches open modal dialogs and
         ' block on serial replies. Re-entry is prevented only by this. It is turned back on only
-        ' at 232 or at the bottom when MenuConnect is still checked.
+        ' by the mount check that restarts the Gemini, or at the bottom when MenuConnect is still
+        ' checked.
         TimerCheckStatus.Enabled = False
         Dim res As String = Globali.GeminiAck()
 
@@ -243,8 +244,8 @@ Partial Public Class FormGemini
                     ' first. A mismatch writes the configured mount model and then sends native
                     ' 65533, which the message says restarts the Gemini.
                     If GeminiGetNative(0, "") <> Val(GetSetting("astroGemini", "5.0", "Mount", "5")) Then
-                        GeminiSetNative(Val(Val(GetSetting("astroGemini", "5.0", "Mount", "5"))), "")
-                        tmpLong = MsgBox("Per poter impostare la montatura Gemini verrà riavviato.", MsgBoxStyle.Exclamation, "Il modello di montatura è cambiato.")
+                        GeminiSetNative(Val(GetSetting("astroGemini", "5.0", "Mount", "5")), "")
+                        MsgBox("Per poter impostare la montatura Gemini verrà riavviato.", MsgBoxStyle.Exclamation, "Il modello di montatura è cambiato.")
                         GeminiSetNative(65533, "")
                         TimerCheckStatus.Enabled = True
                         ' This leaves with G_FirstLoop still True and the timer already re-armed,
@@ -257,13 +258,13 @@ Partial Public Class FormGemini
                         UpDownGuiding.Value = Val(GeminiGetNative(150, ""))
                         UpDownCentering.Value = Val(GeminiGetNative(170, ""))
                         UpDownSlewing.Value = Val(GeminiGetNative(120, ""))
-                        ' These speeds are captured once per connection, and the abort at 416
-                        ' restores them.
+                        ' These speeds are captured once per connection, and the abort slew
+                        ' request below restores them.
                         G_OldCenteringSpeed = UpDownCentering.Value
                         G_OldSlewSpeed = UpDownSlewing.Value
                         ' The guide multiplier is published in absolute units with a dot decimal
                         ' separator whatever the PC culture, so "0,5"-style output becomes "0.5".
-                        saveSetting("AstroLink", "AstroGemini", "GuideRate", Replace((UpDownGuiding.Value * C_OneTrack).ToString, ",", "."))
+                        SaveSetting("AstroLink", "AstroGemini", "GuideRate", Replace((UpDownGuiding.Value * C_OneTrack).ToString, ",", "."))
 
                         resultLx = GeminiGetLx(":GB#")
                         ' A reply outside "0"-"8" leaves the display menu unchanged.
@@ -403,7 +404,7 @@ Partial Public Class FormGemini
                 Select Case varSet
                     Case "0"
                         ' The request is cleared first, and DoesRefraction keeps the choice so
-                        ' that first-pass setup at 351 reapplies it after a reconnect.
+                        ' that the first-pass setup above reapplies it after a reconnect.
                         SaveSetting("AstroLink", "AstroGemini", "SetRefraction", "")
                         MenuRefraction.Checked = False
                         If MenuEqJ2k.Checked = True Then
@@ -481,7 +482,7 @@ Partial Public Class FormGemini
 
                 'set tracking rate
                 varSet = GetSetting("AstroLink", "AstroGemini", "TrackingRate", "")
-                ' Codes 0-4 map to natives 131, 133, 134, 132 and 135. The read-back at 459 uses
+                ' Codes 0-4 map to natives 131, 133, 134, 132 and 135. The read-back below uses
                 ' the same pairs, so the published GetTrackingRate round-trips. Natives 135-137
                 ' publish "".
                 If varSet = "0" Then
@@ -498,7 +499,7 @@ Partial Public Class FormGemini
                     GeminiSetNative(135, "")
                 End If
                 ' The request is cleared on every tick, including when the value is unrecognised.
-                saveSetting("AstroLink", "AstroGemini", "TrackingRate", "")
+                SaveSetting("AstroLink", "AstroGemini", "TrackingRate", "")
 
                 'get the tracking rate
                 resultLx = GeminiGetNative(130, "")
@@ -644,7 +645,7 @@ Partial Public Class FormGemini
                     SerialPortGemini.Write(":hP#")
                     SaveSetting("AstroLink", "AstroGemini", "Slewing", "1")
                     ' "park astrolink" matches no case in the Select below, and G_NextAction is
-                    ' cleared at 715 after FormSlew returns.
+                    ' cleared at the end of the online branch after FormSlew returns.
                     G_NextAction = "park astrolink"
                     FormSlew.ShowDialog()
                 End If
@@ -683,8 +684,9 @@ Partial Public Class FormGemini
                 ElseIf GetSetting("AstroLink", "AstroGemini", "GetUtc", "") = "FromPC" Then
                     SaveSetting("AstroLink", "AstroGemini", "GetUtc", "")
                     dtNow = CDate(GetSetting("AstroLink", "AstroGemini", "UTC", "01/01/2000 00:00:00"))
-                    ' This does the reverse of 615. The stored UTC plus the PC offset gives local
-                    ' time, so 20:00 with "+02" becomes 22:00 before :SL and :SC are sent.
+                    ' This does the reverse of the FromGemini branch. The stored UTC plus the PC
+                    ' offset gives local time, so 20:00 with "+02" becomes 22:00 before :SL and :SC
+                    ' are sent.
                     dtNow = DateAdd(DateInterval.Hour, Val(Format(Now, "zz")), dtNow)
                     SerialPortGemini.ReadTimeout = 2000
                     sTmp = Format(Now, "zz")
@@ -721,16 +723,16 @@ Partial Public Class FormGemini
                     Case "model add"
                         resultLx = GeminiGetLx(":Cm#")
                         If resultLx = "No object!" Then
-                            MsgBox("Non è stato definita alcuna stella da aggiungere al modello.", 16, "Operazione annullata.")
+                            MsgBox("Non è stato definita alcuna stella da aggiungere al modello.", MsgBoxStyle.Critical, "Operazione annullata.")
                         Else
-                            MsgBox("La stella definita è stata aggiunta al modello.", 64, resultLx)
+                            MsgBox("La stella definita è stata aggiunta al modello.", MsgBoxStyle.Information, resultLx)
                         End If
                     Case "model sync"
                         resultLx = GeminiGetLx(":CM#")
                         If resultLx = "No object!" Then
-                            MsgBox("Non è stato definita alcuna stella per sincronizzare il modello.", 16, "Operazione annullata.")
+                            MsgBox("Non è stato definita alcuna stella per sincronizzare il modello.", MsgBoxStyle.Critical, "Operazione annullata.")
                         Else
-                            MsgBox("Il modello è stato sincronizzato sulla stella definita.", 64, resultLx)
+                            MsgBox("Il modello è stato sincronizzato sulla stella definita.", MsgBoxStyle.Information, resultLx)
                         End If
                     Case "goto object"
                         resultLx = GeminiGetLxChar(":Sr" & G_ObjectAr & "#")
@@ -738,42 +740,42 @@ Partial Public Class FormGemini
                         resultLx = GeminiGetLxChar(":Sd" & G_ObjectDec & "#")
                         ' A "0" reply to :Sd cancels the slew and shows the below-horizon message.
                         If resultLx = "0" Then
-                            MsgBox("L'oggetto indicato si trova sotto all'orizzonte.", 16, "Impossibile puntare " & G_ObjectName & ".")
+                            MsgBox("L'oggetto indicato si trova sotto all'orizzonte.", MsgBoxStyle.Critical, "Impossibile puntare " & G_ObjectName & ".")
                         Else
                             resultLx = GeminiGetLx(":MS#")
                             SaveSetting("AstroLink", "AstroGemini", "Slewing", "1")
                             FormSlew.ShowDialog()
                         End If
                     Case "set geo"
-                        userLong = Val(GetSetting("AstroGemini", "5.0", "Latitude", "0"))
-                        dblTmp = Val(GetSetting("AstroGemini", "5.0", "Longitude", "0"))
+                        userLat = Val(GetSetting("AstroGemini", "5.0", "Latitude", "0"))
+                        userLong = Val(GetSetting("AstroGemini", "5.0", "Longitude", "0"))
                         ' The value read from Latitude goes to :St as sign, degrees and minutes.
                         ' For example, 45.25 becomes "+45*15".
-                        If userLong < 0 Then strDms = "-" Else strDms = "+"
-                        userLong = Math.Abs(userLong)
+                        If userLat < 0 Then strLatDms = "-" Else strLatDms = "+"
+                        userLat = Math.Abs(userLat)
                         ' Rounded to whole minutes first, so that 59.5 minutes or more carry into the
                         ' degrees: 45.9975 becomes "+46*00", not "+45*60".
-                        userLong = Math.Round(userLong * 60, MidpointRounding.AwayFromZero) / 60
-                        strDms = strDms & Format(Int(userLong), "00")
-                        userLong = userLong - Int(userLong)
-                        userLong = userLong * 60
-                        strDms = strDms & "*" & Format(userLong, "00")
+                        userLat = Math.Round(userLat * 60, MidpointRounding.AwayFromZero) / 60
+                        strLatDms = strLatDms & Format(Int(userLat), "00")
+                        userLat = userLat - Int(userLat)
+                        userLat = userLat * 60
+                        strLatDms = strLatDms & "*" & Format(userLat, "00")
 
                         ' The Longitude value is sent with its sign inverted. For example, -9.25
                         ' becomes ":Sg+009*15#".
-                        If dblTmp < 0 Then msg = "+" Else msg = "-"
-                        dblTmp = Math.Abs(dblTmp)
-                        dblTmp = Math.Round(dblTmp * 60, MidpointRounding.AwayFromZero) / 60
-                        msg = msg & Format(Int(dblTmp), "000")
-                        dblTmp = dblTmp - Int(dblTmp)
-                        dblTmp = dblTmp * 60
-                        msg = msg & "*" & Format(dblTmp, "00")
-                        resultLx = GeminiGetLxChar(":Sg" & msg & "#")
-                        resultLx = GeminiGetLxChar(":St" & strDms & "#")
+                        If userLong < 0 Then strLonDms = "+" Else strLonDms = "-"
+                        userLong = Math.Abs(userLong)
+                        userLong = Math.Round(userLong * 60, MidpointRounding.AwayFromZero) / 60
+                        strLonDms = strLonDms & Format(Int(userLong), "000")
+                        userLong = userLong - Int(userLong)
+                        userLong = userLong * 60
+                        strLonDms = strLonDms & "*" & Format(userLong, "00")
+                        resultLx = GeminiGetLxChar(":Sg" & strLonDms & "#")
+                        resultLx = GeminiGetLxChar(":St" & strLatDms & "#")
                     Case "start pec"
                         ' Native 509 is read, adjusted and written back. Adding or subtracting 1
                         ' toggles the PEC active bit. This relies on Start being shown only while
-                        ' PEC is inactive and Stop only while it is active, as set at 181-189.
+                        ' PEC is inactive and Stop only while it is active, as set from the PEC status above.
                         tmpLong = Val(GeminiGetNative(509, "")) + 1
                         GeminiSetNative(509, tmpLong.ToString)
                     Case "stop pec"

@@ -128,7 +128,6 @@ Partial Public Class FormGemini
     Private Sub MenuSavePec_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuSavePec.Click
 
         Dim ConfigPath As String = GetSetting("AstroGemini", "5.0", "PecDataPath", My.Computer.FileSystem.SpecialDirectories.MyDocuments)
-        Dim MyReadLine As String = ""
         TimerCheckStatus.Enabled = False
         MySaveFile.InitialDirectory = ConfigPath
         MySaveFile.AddExtension = True
@@ -161,7 +160,6 @@ Partial Public Class FormGemini
 
         ' ValidateNames is set but CheckFileExists is not, unlike the catalogue load.
         Dim ConfigPath As String = GetSetting("AstroGemini", "5.0", "PecDataPath", My.Computer.FileSystem.SpecialDirectories.MyDocuments)
-        Dim MyReadLine As String = ""
         TimerCheckStatus.Enabled = False
         MyOpenFile.InitialDirectory = ConfigPath
         MyOpenFile.AddExtension = True

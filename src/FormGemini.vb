@@ -447,9 +447,9 @@ Partial Public Class FormGemini
 
         ' Elaborazione settings utente
 
-        Me.Top = CDbl(Val(GetSetting("AstroGemini", "5.0", "WindowTop", "0")))
+        Me.Top = Val(GetSetting("AstroGemini", "5.0", "WindowTop", "0"))
         ' With no stored value the window opens at 0,0.
-        Me.Left = CDbl(Val(GetSetting("AstroGemini", "5.0", "WindowLeft", "0")))
+        Me.Left = Val(GetSetting("AstroGemini", "5.0", "WindowLeft", "0"))
 
         ' Carico versione dell'assembly nella title bar della finestra
         ' con la sintassi <Titolo> <vm>.<vn> (esempio AstroGemini 5.0)
