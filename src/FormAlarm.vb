@@ -17,7 +17,7 @@ Public Class FormAlarm
     End Sub
 
     Private Sub ButtonOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonOk.Click
-        Dim ora As String = GeminiGetLxChar(":SE" & Format(UpDownHour.Value, "00") & ":" & Format(UpDownMinute.Value, "00") & ":" & Format(UpDownSecond.Value, "00") & "#")
+        GeminiGetLxChar(":SE" & Format(UpDownHour.Value, "00") & ":" & Format(UpDownMinute.Value, "00") & ":" & Format(UpDownSecond.Value, "00") & "#")
         If (CheckBoxAlarm.Checked) Then
             GeminiSetNative(182, "")
         Else

@@ -19,7 +19,7 @@ Public Class FormHC
     '
     Private Sub FormHC_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        Dim MyReadLine As String = GeminiGetLxChar(":HC1#")
+        GeminiGetLxChar(":HC1#")
         ExitLoop = False
         TimerDisplay.Enabled = True
 
@@ -68,7 +68,7 @@ Public Class FormHC
             End Select
         Loop
         '
-        Dim MyReadLine As String = GeminiGetLxChar(":HC0#")
+        GeminiGetLxChar(":HC0#")
         ' The loop ends only through ExitLoop, so :HC0# above is sent once per session, matching
         ' the :HC1# sent on load.
         Me.Close()

@@ -37,8 +37,6 @@ Public Class FormHcScript
         '
         ' Questa procedura emula il comportamento della HC
         '
-        ' Takes the ignored replies to :HC1# and :HC0#; Val reads a "TimeOut" of a silent mount as 0.
-        Dim liCnt As Integer = 0
         ' Holds the last display text returned by the controller. Every wait loop compares against
         ' this value, so it must be reassigned after each command.
         Dim lsHcStatus As String = ""
@@ -50,7 +48,7 @@ Public Class FormHcScript
         TimerScript.Enabled = False
         '
         ' Si blocca l'Interrupt dall'NCU
-        liCnt = Val(GeminiGetLxChar(":HC1#"))
+        GeminiGetLxChar(":HC1#")
         lsHcStatus = ""
         '
         ' Si imposta la stringa di ricerca
@@ -3889,7 +3887,7 @@ Public Class FormHcScript
         '
         ' END ********************************************************************************
         '
-        liCnt = Val(GeminiGetLxChar(":HC0#"))
+        GeminiGetLxChar(":HC0#")
         ' Closing from inside the tick works because the timer is already off and no further tick
         ' can arrive. The Exit Sub that follows keeps the normal path from running on into
         ' G_GOTO_END, which would send ":HC0#" and call Close a second time.
@@ -3900,7 +3898,7 @@ Public Class FormHcScript
 G_GOTO_END:
         ' Sent on the cancel path as well, so the ":HC1#" from the start of the tick is always
         ' matched by ":HC0#".
-        liCnt = Val(GeminiGetLxChar(":HC0#"))
+        GeminiGetLxChar(":HC0#")
         Close()
         Exit Sub
     End Sub

@@ -12,9 +12,8 @@ Public Class FormMeander
 
     Private Sub ButtonOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonOk.Click
         SaveSetting("AstroGemini", "5.0", "FindArea", UpDownFindArea.Value.ToString())
-        Dim res As String
         ' Mount command is ":MF", the minutes, then "#".
-        res = GeminiGetLxChar(":MF" & UpDownFindArea.Value.ToString() & "#")
+        GeminiGetLxChar(":MF" & UpDownFindArea.Value.ToString() & "#")
         Me.Close()
     End Sub
 

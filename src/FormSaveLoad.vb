@@ -15,7 +15,6 @@ Public Class FormSaveLoad
         Dim OutputFile As StreamWriter
         Dim PecDataPath As String = GetSetting("AstroGemini", "5.0", "PecDataPath", _
                                               My.Computer.FileSystem.SpecialDirectories.MyDocuments)
-        Dim TheAction As String = ""
         Dim NumBytes As Integer
         Dim CorrentByte As Integer
 
@@ -146,7 +145,7 @@ Public Class FormSaveLoad
     End Sub
 
     Private Sub TimerSaveGuc_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerSaveGuc.Tick
-        Dim Chain As String
+        Dim CatalogEntry As String
         Dim OutputFile As StreamWriter
 
         TimerSaveGuc.Enabled = False
@@ -161,12 +160,12 @@ Public Class FormSaveLoad
         FormGemini.SerialPortGemini.Write(":Os#")
         Do
             System.Windows.Forms.Application.DoEvents()
-            Chain = GeminiGetLx(":Or#")
-            If Chain = "END" Then 'Se vero fine trasmissioni.
+            CatalogEntry = GeminiGetLx(":Or#")
+            If CatalogEntry = "END" Then 'Se vero fine trasmissioni.
                 Exit Do
             End If
             ' Each line ends with "#" so the load can send it after ":Od" as a complete command.
-            OutputFile.WriteLine(Chain & "#")
+            OutputFile.WriteLine(CatalogEntry & "#")
         Loop
 
         OutputFile.Close()
@@ -179,7 +178,6 @@ Public Class FormSaveLoad
 
     Private Sub TimerLoadGuc_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerLoadGuc.Tick
         Dim InputFile As StreamReader
-        Dim intstringLength As Integer
 
         TimerLoadGuc.Enabled = False
         Me.Cursor = Cursors.WaitCursor
@@ -195,8 +193,7 @@ Public Class FormSaveLoad
         While InputFile.EndOfStream = False
             System.Windows.Forms.Application.DoEvents()
             Dim CorrentRow As String = InputFile.ReadLine
-            intstringLength = Len(CorrentRow) + 2
-            ProgressBarSaveLoad.Step = intstringLength
+            ProgressBarSaveLoad.Step = Len(CorrentRow) + 2
             ProgressBarSaveLoad.PerformStep()
             FormGemini.SerialPortGemini.Write(":Od" & CorrentRow)
         End While

@@ -2,7 +2,7 @@ Public Class FormSettings
 
     Private Sub FormSettings_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim I As Integer
-        Dim [type] As Integer
+        Dim MountIndex As Integer
 
         ' Telescopio base:
         UpDownFocalLen.Value = Val(GetSetting("AstroGemini", "5.0", "FocalLen", "400"))
@@ -11,9 +11,9 @@ Public Class FormSettings
         UpDownObstruction.Value = Val(GetSetting("AstroGemini", "5.0", "Obstruction", "0"))
 
         ' Seleziona il tipo di montatura indicato nel registro di sistema:
-        [type] = Val(GetSetting("AstroGemini", "5.0", "Mount", "5"))
+        MountIndex = Val(GetSetting("AstroGemini", "5.0", "Mount", "5"))
         ' The saved index must lie within 0 to 6, the mount list.
-        ComboBoxMountType.SelectedIndex = [type]
+        ComboBoxMountType.SelectedIndex = MountIndex
 
         ' Restituisce l'elenco delle porte seriali:
         ComboBoxPort.Items.Clear()

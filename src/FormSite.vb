@@ -133,31 +133,31 @@ Public Class FormSite
         'Costruisce il file di Google Earth
         SaveSetting("AstroGemini", "5.0", "SitePath", SaveFileSite.FileName)
         ' False overwrites any existing file instead of appending to it.
-        Dim CrunchWriter As New StreamWriter(SaveFileSite.FileName, False)
-        CrunchWriter.WriteLine("<kml xmlns=""http://www.opengis.net/kml/2.2"" xmlns:gx=""http://www.google.com/kml/ext/2.2"" xmlns:kml=""http://www.opengis.net/kml/2.2"" xmlns:atom=""http://www.w3.org/2005/Atom"">")
-        CrunchWriter.WriteLine("<Document>")
-        CrunchWriter.WriteLine("<name>Siti Osservativi di AstroGemini</name>")
-        CrunchWriter.WriteLine("<Placemark>")
-        CrunchWriter.WriteLine("<name>" & System.Security.SecurityElement.Escape(TextLine) & "</name>")
-        CrunchWriter.WriteLine("<Point>")
+        Dim KmlWriter As New StreamWriter(SaveFileSite.FileName, False)
+        KmlWriter.WriteLine("<kml xmlns=""http://www.opengis.net/kml/2.2"" xmlns:gx=""http://www.google.com/kml/ext/2.2"" xmlns:kml=""http://www.opengis.net/kml/2.2"" xmlns:atom=""http://www.w3.org/2005/Atom"">")
+        KmlWriter.WriteLine("<Document>")
+        KmlWriter.WriteLine("<name>Siti Osservativi di AstroGemini</name>")
+        KmlWriter.WriteLine("<Placemark>")
+        KmlWriter.WriteLine("<name>" & System.Security.SecurityElement.Escape(TextLine) & "</name>")
+        KmlWriter.WriteLine("<Point>")
         'Controllo sulla quota sul livello dei vari mari
         'Google Earth utilizza un modello geoplogico
         'che non corrisponde assolutamente al riail, aqusto in sardegna
         'danno 120 metri di dislivello tra terra e mare e non 2.
         If UpDownElevation.Value = 0 Then
-            CrunchWriter.WriteLine("<altitudeMode>relativeToGround</altitudeMode>")
+            KmlWriter.WriteLine("<altitudeMode>relativeToGround</altitudeMode>")
         Else
-            CrunchWriter.WriteLine("<altitudeMode>absolute</altitudeMode>")
+            KmlWriter.WriteLine("<altitudeMode>absolute</altitudeMode>")
         End If
         ' KML orders coordinates as longitude, latitude, altitude, separated by commas. That is
         ' why decimal commas must be turned into dots first.
-        CrunchWriter.WriteLine("<coordinates>" & Replace(Lon.ToString, ",", ".") & "," & Replace(Lat.ToString, ",", ".") & "," & Replace(UpDownElevation.Value.ToString, ",", ".") & "</coordinates>")
-        CrunchWriter.WriteLine("</Point>")
-        CrunchWriter.WriteLine("</Placemark>")
-        CrunchWriter.WriteLine("</Document>")
-        CrunchWriter.WriteLine("</kml>")
-        CrunchWriter.Close()
-        CrunchWriter.Dispose()
+        KmlWriter.WriteLine("<coordinates>" & Replace(Lon.ToString, ",", ".") & "," & Replace(Lat.ToString, ",", ".") & "," & Replace(UpDownElevation.Value.ToString, ",", ".") & "</coordinates>")
+        KmlWriter.WriteLine("</Point>")
+        KmlWriter.WriteLine("</Placemark>")
+        KmlWriter.WriteLine("</Document>")
+        KmlWriter.WriteLine("</kml>")
+        KmlWriter.Close()
+        KmlWriter.Dispose()
     End Sub
 
     ''' <summary>
@@ -208,7 +208,7 @@ Public Class FormSite
         Dim Lat As Double                   'Temporaneo della latitud
         Dim Header As Boolean               'Flag: True se ha già letto l'intestazione
         Dim TextLine As String              'Buffer di linea letto dal file
-        Dim S1 As String                    'Buffer temporaneo
+        Dim TagText As String               'Buffer temporaneo
         Dim ArrX() As String                'Array delle coordinate estratte
 
         Fn = GetSetting("AstroGemini", "5.0", "SitePath", My.Computer.FileSystem.SpecialDirectories.MyDocuments)
@@ -237,7 +237,7 @@ Public Class FormSite
             If InStrm.EndOfStream Then Exit Do
             ' Tabs are removed and the line trimmed, so indented tags still match. Each tag must
             ' sit on a line of its own.
-            TextLine = Trim$(Replace(InStrm.ReadLine, Chr(9), ""))
+            TextLine = Trim$(Replace(InStrm.ReadLine, vbTab, ""))
             Select Case LCase(TextLine)
                 Case "<placemark>"
                     ' Names and coordinates count only inside a Placemark, so the Document name
@@ -255,17 +255,17 @@ Public Class FormSite
                     ' This test and the one for coordinates are case-sensitive and need the whole
                     ' element on one line. The Select above matches in lower case.
                     If Header And (Strings.Left(TextLine, 6) = "<name>") Then
-                        S1 = TextLine
-                        S1 = Replace(S1, "<NAME>", "", Compare:=vbTextCompare)
-                        S1 = Replace(S1, "</NAME>", "", Compare:=vbTextCompare)
-                        S1 = System.Net.WebUtility.HtmlDecode(S1)
-                        Array_SiteNames.Add(S1)
+                        TagText = TextLine
+                        TagText = Replace(TagText, "<NAME>", "", Compare:=vbTextCompare)
+                        TagText = Replace(TagText, "</NAME>", "", Compare:=vbTextCompare)
+                        TagText = System.Net.WebUtility.HtmlDecode(TagText)
+                        Array_SiteNames.Add(TagText)
                     End If
                     If Header And (Strings.Left(TextLine, 13) = "<coordinates>") And (InStr(TextLine, "</coordinates>", CompareMethod.Text) > 0) Then
-                        S1 = TextLine
-                        S1 = Replace(S1, "<COORDINATES>", "", Compare:=vbTextCompare)
-                        S1 = Replace(S1, "</COORDINATES>", "", Compare:=vbTextCompare)
-                        Array_Coordinates.Add(S1)
+                        TagText = TextLine
+                        TagText = Replace(TagText, "<COORDINATES>", "", Compare:=vbTextCompare)
+                        TagText = Replace(TagText, "</COORDINATES>", "", Compare:=vbTextCompare)
+                        Array_Coordinates.Add(TagText)
                     End If
             End Select
         Loop

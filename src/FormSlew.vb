@@ -49,46 +49,46 @@ Public Class FormSlew
         End If
 
         'STATUS BAR
-        Dim GeminiById As String
+        Dim GeminiReply As String
 
         'Leggi AR
-        GeminiById = GeminiGetLx(":GR#")
-        SaveSetting("AstroLink", "AstroGemini", "RightAscension", GeminiById)
-        FormGemini.StatusAr.Text = "RA: " & GeminiById
+        GeminiReply = GeminiGetLx(":GR#")
+        SaveSetting("AstroLink", "AstroGemini", "RightAscension", GeminiReply)
+        FormGemini.StatusAr.Text = "RA: " & GeminiReply
 
 
         'Leggi Dec
-        GeminiById = GeminiGetLx(":GD#")
-        SaveSetting("AstroLink", "AstroGemini", "Declination", GeminiById)
-        FormGemini.StatusDec.Text = "Dec: " & GeminiById
+        GeminiReply = GeminiGetLx(":GD#")
+        SaveSetting("AstroLink", "AstroGemini", "Declination", GeminiReply)
+        FormGemini.StatusDec.Text = "Dec: " & GeminiReply
 
         'Leggi Alt
-        GeminiById = GeminiGetLx(":GA#")
-        SaveSetting("AstroLink", "AstroGemini", "Altitude", GeminiById)
-        FormGemini.StatusAlt.Text = "Alt: " & GeminiById
+        GeminiReply = GeminiGetLx(":GA#")
+        SaveSetting("AstroLink", "AstroGemini", "Altitude", GeminiReply)
+        FormGemini.StatusAlt.Text = "Alt: " & GeminiReply
 
         'Leggi Azm
-        GeminiById = GeminiGetLx(":GZ#")
-        SaveSetting("AstroLink", "AstroGemini", "Azimuth", GeminiById)
-        FormGemini.StatusAzm.Text = "Azm: " & GeminiById
+        GeminiReply = GeminiGetLx(":GZ#")
+        SaveSetting("AstroLink", "AstroGemini", "Azimuth", GeminiReply)
+        FormGemini.StatusAzm.Text = "Azm: " & GeminiReply
 
         'Leggi ST
-        GeminiById = GeminiGetLx(":GS#")
-        SaveSetting("AstroLink", "AstroGemini", "SideralTime", GeminiById)
-        FormGemini.StatusSideralTime.Text = "ST: " & GeminiById
+        GeminiReply = GeminiGetLx(":GS#")
+        SaveSetting("AstroLink", "AstroGemini", "SideralTime", GeminiReply)
+        FormGemini.StatusSideralTime.Text = "ST: " & GeminiReply
 
         'Leggi Side
-        GeminiById = GeminiGetLx(":Gm#")
-        SaveSetting("AstroLink", "AstroGemini", "SideOfPier", GeminiById)
-        FormGemini.StatusPier.Text = "Pier: " & GeminiById
+        GeminiReply = GeminiGetLx(":Gm#")
+        SaveSetting("AstroLink", "AstroGemini", "SideOfPier", GeminiReply)
+        FormGemini.StatusPier.Text = "Pier: " & GeminiReply
 
         'Leggi HA
-        GeminiById = GeminiGetLx(":GH#")
+        GeminiReply = GeminiGetLx(":GH#")
         ' Unlike the other readings, hour angle is only displayed and not stored.
-        FormGemini.StatusHourAngle.Text = "HA: " & GeminiById
+        FormGemini.StatusHourAngle.Text = "HA: " & GeminiReply
 
         'Leggi Status
-        GeminiById = GeminiGetLxChar(":h?#")
+        GeminiReply = GeminiGetLxChar(":h?#")
         GeminiGetStatus()
 
 
@@ -98,10 +98,10 @@ Public Class FormSlew
 
             Case "park cwd", "park home", "park astrolink"
 
-                GeminiById = GeminiGetLxChar(":h?#")
+                GeminiReply = GeminiGetLxChar(":h?#")
 
-                If GeminiById = "2" Then  'Guarda se ha finito il PARK
-                    'Ha finito.....
+                If GeminiReply = "2" Then  'Guarda se ha finito il PARK
+                    'Non ha ancora finito.....
                 Else
                     Me.Close()
 
@@ -110,16 +110,16 @@ Public Class FormSlew
             Case "goto object", "goto astrolink", "meridian flip"
 
                 If GemStatus_Goto = True Then  'Guarda se ha finito il GOTO
-                    'Ha finito....
+                    'Non ha ancora finito....
                 Else
                     Me.Close()
 
                 End If
 
             Case "search meander"
-                GeminiById = GeminiGetLxChar(":Gv#")
+                GeminiReply = GeminiGetLxChar(":Gv#")
 
-                If GeminiById <> "C" Then  'Guarda se ha finito il GOTO
+                If GeminiReply <> "C" Then  'Guarda se ha finito la ricerca
                     Me.Close()
                 End If
         End Select

@@ -43,7 +43,6 @@ Public Class FormStoreSite
 
     Private Sub ButtonOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonOk.Click
 
-        Dim s As String
         ' Stays 0 if no slot is checked, and then no name command is sent.
         Dim NumSite As Integer = 0
 
@@ -65,20 +64,20 @@ Public Class FormStoreSite
         ' The slot script runs before the name is written, even when the name is empty.
         FormHcScript.ShowDialog()
 
-        Dim s1 As String
+        Dim SiteName As String
 
-        s1 = Trim(TextSiteName.Text)
+        SiteName = Trim(TextSiteName.Text)
 
-        If s1 <> "" Then
+        If SiteName <> "" Then
             Select Case NumSite
                 Case 1
-                    s = GeminiGetLxChar(":SM" & s1 & "#")
+                    GeminiGetLxChar(":SM" & SiteName & "#")
                 Case 2
-                    s = GeminiGetLxChar(":SN" & s1 & "#")
+                    GeminiGetLxChar(":SN" & SiteName & "#")
                 Case 3
-                    s = GeminiGetLxChar(":SO" & s1 & "#")
+                    GeminiGetLxChar(":SO" & SiteName & "#")
                 Case 4
-                    s = GeminiGetLxChar(":SP" & s1 & "#")
+                    GeminiGetLxChar(":SP" & SiteName & "#")
             End Select
         End If
 

@@ -91,7 +91,7 @@ Module Globali
         FormGemini.SerialPortGemini.Write(LxCommand)
 
         Try
-            GeminiGetLxChar = CStr(Chr(FormGemini.SerialPortGemini.ReadChar()))
+            GeminiGetLxChar = Chr(FormGemini.SerialPortGemini.ReadChar())
         Catch ex As System.TimeoutException
             GeminiGetLxChar = "TimeOut"
         End Try
@@ -278,7 +278,7 @@ Module Globali
             End If
             My.Application.DoEvents()
             Try
-                n = CInt(FormGemini.SerialPortGemini.ReadByte) Mod 128
+                n = FormGemini.SerialPortGemini.ReadByte Mod 128
             Catch ex As System.TimeoutException
                 ' A silent mount ends the wait once Cancel has been pressed, as byte 25 would.
                 If G_HcCancel Then n = 25 Else n = 0
