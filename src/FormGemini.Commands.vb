@@ -7,7 +7,7 @@ Imports Microsoft.Win32
 Partial Public Class FormGemini
     Inherits System.Windows.Forms.Form
 
-#Region "Buttons"
+#Region "Buttons and Menus"
 
     Private Sub ButtonPark_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonPark.Click
         ' ShowDialog blocks until FormPark closes, so G_ParkMode is read only after the user has

@@ -335,7 +335,7 @@ Partial Public Class FormGemini
 
 #End Region
 
-#Region "Public Subs"
+#Region "Form Subs"
 
 #Region "MenuQuitClick"
     Private Sub MenuQuit_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MenuQuit.Click
@@ -499,7 +499,7 @@ Partial Public Class FormGemini
 
 #End Region
 
-#Region "Friend Subs"
+#Region "Connection Subs"
 
 #Region "MenuSettingsClick"
     Private Sub MenuSettings_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuSettings.Click
