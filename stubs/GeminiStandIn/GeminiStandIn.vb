@@ -370,7 +370,7 @@ Module GeminiStandIn
                 End If
         End Select
         If (PecBits And 16) <> 0 AndAlso now >= TrainingStep Then
-            PecBits = PecBits - 16 + 4
+            PecBits = (PecBits And Not (16 Or 8)) Or 4
             TrainingStep = now.AddSeconds(4)
         ElseIf (PecBits And 4) <> 0 AndAlso now >= TrainingStep Then
             ' Training done: the table holds what was measured over one worm turn.
